@@ -86,6 +86,59 @@ Partial Public Class Form1
     Public mboolToggle As Boolean = False
     Public strClientCred_JSON As String = ""
     Public mstrConsumerKey As String = "YOUR_CONSUMER_KEY"
+    Public A1() As String
+    Public A5start_cust_or_group() As String
+    Public A9Item_or_Price_Code() As String
+    Public A10Price_Code_Minor() As String
+    Public A34discount_1() As String
+    Public A49MajorDescription() As String
+    Public A50MinorDescription() As String
+    Public mstrDiscountCust() As String
+    Public mstrDiscountSeq() As String
+    Public mstrDiscountName() As String
+    Public mstrDiscountPricecode() As String
+    Public mstrDiscountPricecodeMinor() As String
+    Public mstrDiscountStartDate() As String
+    Public mstrDiscountEndDate() As String
+    Public mstrDiscountSaleType() As String
+    Public mstrDiscountDiscount1() As String
+    Public mstrDiscountDiscount2() As String
+    Public mstrDiscountDiscount3() As String
+    Public mstrDiscountCreatedby() As String
+    Public mstrDiscountCreatedDate() As String
+    Public mstrDiscountMajorDiscription() As String
+    Public mstrDiscountMinorDiscription() As String
+    Public mstrGroupSalesID1() As String
+    Public mstrGroupCustCode() As String
+    Public mstrGroupCustomerName() As String
+    Public mstrGroupSeq() As String
+    Public mstrGroupGroupID() As String
+    Public mstrGroupDescription() As String
+    Public mstrGroupRankNo() As String
+    Public mstrGroupUniqueID() As String
+    Public mstrLookupMajorMinor() As String
+    Public mstrLookupDiscount() As String
+    Public mstrLookupProdID() As String
+    Public mstrNAP() As String
+    Public mstrNACA() As String
+    Public mstrNACO() As String
+    Public mstrNAHD() As String
+    Public mstrOdataV2Tokens() As String
+    Public strCustID() As String
+    Public strCustSeq() As String
+    Public mintExtract_DiscountrecordsTotal As Integer = 0
+    Public mintGroupCount As Integer = 0
+    Public mintDiscountCount As Integer = 0
+    Public mstrTMAccount As String = ""
+    Public mstrTMName As String = ""
+    Public mstrTMStreet As String = ""
+    Public mstrTMCity As String = ""
+    Public mstrTMState As String = ""
+    Public mstrTMZip As String = ""
+    Public mstrTMEmail As String = ""
+    Public mstrTMPhone As String = ""
+    Public mstrProdSwap As String = ""
+    Public mstrUploadFileName As String = ""
 
     Public Sub New()
         InitializeComponent()

@@ -1,0 +1,2 @@
+Public Class SplashScreen1
+End Class

@@ -1,0 +1,2 @@
+Public Class frmProgress
+End Class
