@@ -217,7 +217,7 @@ Partial Public Class Form1
             progItems.Value = intSelCount
             lblAction.Text = "Compiling List"
             Refresh()
-        Loop Until intSelCount = mstSelectedPricePageUIDResponse.Count - 1
+        Loop Until intSelCount = mstSelectedPricePageUIDResponse.Count
         intSelCount = 0
 
         progItems.Maximum = mstSelectedPricePage.Count
