@@ -110,29 +110,28 @@ Partial Public Class Form1
 
     Private Sub cmdPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrint.Click
         If tbStrip.SelectedTab Is TabPage1 Then
-            ' A grid count of 1 is treated as nothing to print.
-            If dgvPlumbing.RowCount = 1 Then
+            If dgvPlumbing.RowCount = 0 Then
                 MsgBox("Nothing to Add")
                 Exit Sub
             End If
         End If
 
         If tbStrip.SelectedTab Is TabPage2 Then
-            If dgvCab.RowCount = 1 Then
+            If dgvCab.RowCount = 0 Then
                 MsgBox("Nothing to Add")
                 Exit Sub
             End If
         End If
 
         If tbStrip.SelectedTab Is TabPage3 Then
-            If dgvCounter.RowCount = 1 Then
+            If dgvCounter.RowCount = 0 Then
                 MsgBox("Nothing to Add")
                 Exit Sub
             End If
         End If
 
         If tbStrip.SelectedTab Is TabPage4 Then
-            If dgvHardware.RowCount = 1 Then
+            If dgvHardware.RowCount = 0 Then
                 MsgBox("Nothing to Add")
                 Exit Sub
             End If

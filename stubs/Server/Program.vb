@@ -267,7 +267,7 @@ Module Program
 
     Private Sub start_mail(cert As X509Certificate2)
         Dim options = New SmtpServerOptionsBuilder().ServerName("localhost").Endpoint(
-            Sub(b) b.Endpoint(New IPEndPoint(IPAddress.Loopback, 587)).AllowUnsecureAuthentication(False).AuthenticationRequired(True).Certificate(cert)).Build()
+            Sub(b) b.Endpoint(New IPEndPoint(IPAddress.Loopback, 587)).AllowUnsecureAuthentication(False).AuthenticationRequired(True).Certificate(cert).SupportedSslProtocols(System.Security.Authentication.SslProtocols.Tls Or System.Security.Authentication.SslProtocols.Tls11 Or System.Security.Authentication.SslProtocols.Tls12)).Build()
         Dim services As New SmtpServer.ComponentModel.ServiceProvider()
         services.Add(New MailStore())
         services.Add(New MailUser())
