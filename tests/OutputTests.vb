@@ -118,7 +118,7 @@ Public Class OutputTests
         Assert.AreEqual("86400", auth.txtExpire.Text)
         auth.txtConsumer.Text = "pricing"
         auth.txtConsumerKey.Text = "key-1"
-        auth.btnSave.PerformClick()
+        CustomerTests.raise(auth.btnSave, "OnClick", EventArgs.Empty)
         pump()
         Assert.AreEqual("pricing,key-1", File.ReadAllText("ini.csv").Trim())
     End Sub
