@@ -40,12 +40,6 @@ Public Module Ui
         Return P.Forms.Form1
     End Function
 
-    Public ReadOnly Property Forms As Object
-        Get
-            Return P.Forms
-        End Get
-    End Property
-
     Public Sub pump(Optional ByVal ms As Integer = 300)
         Dim until = DateTime.Now.AddMilliseconds(ms)
         Do
