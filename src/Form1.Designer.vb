@@ -1506,6 +1506,7 @@ Partial Class Form1
         Me.PictureBox1.Size = New System.Drawing.Size(441, 124)
         Me.PictureBox1.TabIndex = 19
         Me.PictureBox1.TabStop = False
+        Me.PictureBox1.Visible = False
         '
         'PrintDialog1
         '

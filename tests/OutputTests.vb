@@ -103,11 +103,19 @@ Public Class OutputTests
         Assert.IsTrue(edit.txtSMTPHost.Visible)
         edit.cmbTMAccount.SelectedItem = "1105"
         Assert.AreEqual("Lee Morgan", edit.txtTMName.Text)
+        ' A recording xdg-open first on PATH stands for the viewer.
+        File.WriteAllText("xdg-open", "#!/bin/sh" & vbLf & "echo ""$@"" > opened.txt" & vbLf)
+        Process.Start(New ProcessStartInfo("chmod", "+x xdg-open") With {.UseShellExecute = False}).WaitForExit()
+        Dim oldPath = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", Directory.GetCurrentDirectory() & ":" & oldPath)
         Try
-            edit.Label14.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(edit.Label14, {EventArgs.Empty})
-        Catch ex As TargetInvocationException When TypeOf ex.InnerException Is ComponentModel.Win32Exception
-            ' Mono here cannot hand the sheet to a viewer (see README); the sheet is written first.
+            CustomerTests.raise(edit.Label14, "OnClick", EventArgs.Empty)
+        Finally
+            Environment.SetEnvironmentVariable("PATH", oldPath)
         End Try
+        pump(1000)
+        Assert.AreEqual("Matrix_Sheet.csv", File.ReadAllText("opened.txt").Trim())
+        Assert.IsFalse(form1.IsDisposed)
         Dim sheet = File.ReadAllLines("Matrix_Sheet.csv")
         StringAssert.StartsWith("""Product Brand"",""Group""", sheet(0))
         Assert.IsTrue(sheet.Any(Function(l) l.StartsWith("""Bayside Sinks"",""Plumbing"",""0 (1.000) "",""15 (.850) """)))
