@@ -472,6 +472,7 @@ block:
 
     Private Sub btnSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSettings.Click
         'OPEN SETTINGS WHEN CLICKED
+        Load_TM()                                                   'RUN SUB
         frmTMEdit.cmbTMAccount.Text = UCase(lblAccount.Text)
         frmTMEdit.txtTMName.Text = lblTMName.Text
         frmTMEdit.txtTMAddress.Text = lblAddress.Text               ' asign those variables to a form to display to the user.
@@ -486,7 +487,6 @@ block:
         frmTMEdit.txtPort.Text = mstrSMTPPort
         frmTMEdit.txtSMTPFrom.Text = mstrSMTPFrom
 
-        Load_TM()                                                   'RUN SUB
         frmTMEdit.Show()
     End Sub
 

@@ -749,7 +749,7 @@ Partial Class Form1
         'cmbCustName
         '
         Me.cmbCustName.BackColor = System.Drawing.SystemColors.Window
-        Me.cmbCustName.ForeColor = System.Drawing.SystemColors.ActiveCaptionText
+        Me.cmbCustName.ForeColor = System.Drawing.SystemColors.WindowText
         Me.cmbCustName.FormattingEnabled = True
         Me.cmbCustName.Location = New System.Drawing.Point(115, 92)
         Me.cmbCustName.Margin = New System.Windows.Forms.Padding(4)

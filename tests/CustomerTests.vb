@@ -48,6 +48,8 @@ Public Class CustomerTests
         CollectionAssert.AreEqual({"1012", "PL-BAY0B", "Plumbing Brands", "0.85", "15.00"}, bayside.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(s) s.Text))
         CollectionAssert.Contains(column(form1.ListView1, 2), "Cedar Ridge Cabinets")
         Assert.AreEqual("Line Count: 3", form1.Label4.Text)
+        ' The names must not be drawn in the colour of the box behind them.
+        Assert.AreNotEqual(form1.cmbCustName.BackColor.ToArgb(), form1.cmbCustName.ForeColor.ToArgb())
         ' Mono paints a visible picture box over the list, so none may overlap it.
         Assert.IsFalse(form1.GroupBox1.Controls.OfType(Of PictureBox)().Any(Function(c) c.Visible AndAlso c.Bounds.IntersectsWith(form1.ListView1.Bounds)))
     End Sub

@@ -97,6 +97,7 @@ Public Class OutputTests
         form1.btnSettings.PerformClick()
         pump()
         Dim edit = P.Forms.frmTMEdit
+        Assert.AreEqual("1001", edit.cmbTMAccount.Text)
         Assert.AreEqual("Pat Rivera", edit.txtTMName.Text)
         Assert.IsFalse(edit.txtSMTPHost.Visible)
         edit.chkServer.Checked = True
