@@ -583,7 +583,8 @@ Partial Public Class Form1
 
         Catch ex As WebException
             ' A 404 is passed over without a message.
-            Select Case DirectCast(ex.Response, System.Net.HttpWebResponse).StatusCode
+            If ex.Response Is Nothing Then MsgBox(ex.Message)
+            Select Case DirectCast(ex.Response, System.Net.HttpWebResponse)?.StatusCode
                 Case HttpStatusCode.NotFound
                 Case HttpStatusCode.BadRequest
                     MsgBox("400 Bad Web Request")
@@ -594,6 +595,7 @@ Partial Public Class Form1
                     frmAuth.txt500Errors.Text = resp.ToString
                     fiveHundred_error()
             End Select
+            ex.Response?.Close()
         Finally
             ' Closing the response releases the connection whether or not the request succeeded.
             If RespCode IsNot Nothing Then RespCode.Close()

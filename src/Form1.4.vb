@@ -313,6 +313,7 @@ block:
             FileClose(1)
             objEmail = Nothing
         End Try
+        objMessage.Dispose()
 
         ' upload_file runs whether the send succeeded or failed with one of the caught exceptions;
         ' only an uncaught exception skips it.
@@ -401,6 +402,7 @@ block:
             FileClose(1)
             objEmail = Nothing
         End Try
+        objMessage.Dispose()
 
         email_4()       'RUN ANOTHER EMAIL
 
@@ -539,9 +541,9 @@ block:
         ' Sections go out as Plumbing, Counter, Cabinetry, Hardware, which is not the tab order;
         ' anything reading Matrix.csv meets them in this order.
         WriteLine(1, "Plumbing", "Percentages")
-        ' Each loop stops at Rows.Count - 1, so the grid's last row is never written; with 5 rows,
-        ' indexes 0 to 3 go out. i starts at 0 because VB zeroes a new Integer.
-        Do Until i = dgvPlumbing.Rows.Count - 1
+        ' Each loop writes every grid row; with 5 rows, indexes 0 to 4 go out. i starts at 0
+        ' because VB zeroes a new Integer.
+        Do Until i = dgvPlumbing.Rows.Count
             ' Value.ToString needs every brand and percentage cell in the written rows to hold a
             ' value. WriteLine quotes strings and separates them with commas, giving a line like
             ' "Brand","10".
@@ -551,21 +553,21 @@ block:
 
         i = 0
         WriteLine(1, "Counter", "Percentages")
-        Do Until i = dgvCounter.Rows.Count - 1
+        Do Until i = dgvCounter.Rows.Count
             WriteLine(1, dgvCounter.Rows(i).Cells("CountBrand").Value.ToString, dgvCounter.Rows(i).Cells("CountPercentage").Value.ToString)
             i = i + 1
         Loop
 
         i = 0
         WriteLine(1, "Cabinetry - Kitchen & Bath", "Percentages")
-        Do Until i = dgvCab.Rows.Count - 1
+        Do Until i = dgvCab.Rows.Count
             WriteLine(1, dgvCab.Rows(i).Cells("CabBrand").Value.ToString, dgvCab.Rows(i).Cells("CabPercentage").Value.ToString)
             i = i + 1
         Loop
 
         i = 0
         WriteLine(1, "Hardware & Accessories", "Percentages")
-        Do Until i = dgvHardware.Rows.Count - 1
+        Do Until i = dgvHardware.Rows.Count
             WriteLine(1, dgvHardware.Rows(i).Cells("HDWBrand").Value.ToString, dgvHardware.Rows(i).Cells("HDWPercentage").Value.ToString)
             i = i + 1
         Loop

@@ -264,8 +264,8 @@ Partial Public Class Form1
                 frmAddressChange.strChkResult7 = ""
                 Exit Sub
             End Try
+            MessageBox.Show("Your email was sucessully sent", "Email Submission", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
-        MessageBox.Show("Your email was sucessully sent", "Email Submission", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     End Sub
 
     Private Sub btnSpNetChg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSpNetChg.Click
@@ -396,6 +396,7 @@ Partial Public Class Form1
             System.Threading.Thread.Sleep(500)
             frmProgress.Close()
             attachFile.Dispose()
+            MessageBox.Show("Your email was sucessully sent", "Email Submission", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Catch errorFormatException As System.FormatException
             Dim err1 As System.FormatException = errorFormatException
             MessageBox.Show(err1.Message & " :Format Exception. Please checke your internet connection or contact support")
@@ -407,8 +408,8 @@ Partial Public Class Form1
             frmProgress.Close()
             FileClose(1)
             client = Nothing
-            MessageBox.Show("Your email was sucessully sent", "Email Submission", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
+        Email.Dispose()
         frmRestrict.Close()
         Dim sFile As String = mstrUploadRestrictionFileName
         If System.IO.File.Exists(sFile) = True Then

@@ -122,6 +122,7 @@ Partial Public Class Form1
             Dim newRequest As HttpWebRequest = WebRequest.Create(cstrUrl)
             newRequest.Method = "POST"
             newRequest.Accept = "application/json"
+            newRequest.ContentType = "application/json"
             ' The payload must be built before its byte length is taken below.
             build_client_key_payload() 'build the JSON detail for the call
             Dim dataStream As Stream
@@ -136,7 +137,6 @@ Partial Public Class Form1
             ' now perform the request
             Dim myResponse As WebResponse = newRequest.GetResponse()
             dataStream = myResponse.GetResponseStream()
-            newRequest.ContentType = "application/json"
             objStreamReader = New StreamReader(myResponse.GetResponseStream())
             'Put all the output in a value and trim out the access token
             Dim Result As String = objStreamReader.ReadToEnd()
@@ -195,7 +195,8 @@ Partial Public Class Form1
                 objStreamWriter.WriteLine(result)
                 objStreamWriter.Close()
             Catch wex As WebException
-                Select Case (CType(wex.Response, HttpWebResponse).StatusCode)
+                If wex.Response Is Nothing Then MsgBox(wex.Message)
+                Select Case (CType(wex.Response, HttpWebResponse)?.StatusCode)
                     ' A 404 is ignored without telling the user.
                     Case HttpStatusCode.NotFound
 
@@ -212,6 +213,7 @@ Partial Public Class Form1
                         fiveHundred_error()
 
                 End Select
+                wex.Response?.Close()
             Finally
                 If Not myResponse Is Nothing Then myResponse.Close()
             End Try
@@ -295,7 +297,8 @@ Partial Public Class Form1
             objStreamWriter.Close()
             objStreamReader.Close()
         Catch wex As WebException
-            Select Case (CType(wex.Response, HttpWebResponse).StatusCode)
+            If wex.Response Is Nothing Then MsgBox(wex.Message)
+            Select Case (CType(wex.Response, HttpWebResponse)?.StatusCode)
                 Case HttpStatusCode.NotFound
 
                 Case HttpStatusCode.BadRequest
@@ -308,6 +311,7 @@ Partial Public Class Form1
                     frmAuth.txt500Errors.Text = text.ToString
                     fiveHundred_error()
             End Select
+            wex.Response?.Close()
         Finally
             If Not myResponse Is Nothing Then myResponse.Close()
         End Try
@@ -349,9 +353,9 @@ Partial Public Class Form1
         If cmbBranch.Text <> "" Then
             mstrAddressRecordURL = mstrAddressRecordURL & "?$query=AddressId = '" & txtID.Text & "'"
         End If
-        ' Empty the file first so a failed request cannot leave an earlier customer's address to
-        ' be parsed below.
-        System.IO.File.WriteAllText("address.xml", "")
+        ' Empty the file first (an empty root) so a failed request cannot leave an earlier
+        ' customer's address to be parsed below.
+        System.IO.File.WriteAllText("address.xml", "<Addresses />")
 
         populate_address_combobox()
         ' Reset to the base URL so the next call adds one query instead of stacking a second one
@@ -421,7 +425,8 @@ Partial Public Class Form1
             objStreamWriter.Close()
             objStreamReader.Close()
         Catch wex As WebException
-            Select Case (CType(wex.Response, HttpWebResponse).StatusCode)
+            If wex.Response Is Nothing Then MsgBox(wex.Message)
+            Select Case (CType(wex.Response, HttpWebResponse)?.StatusCode)
                 Case HttpStatusCode.NotFound
 
                 Case HttpStatusCode.BadRequest
@@ -434,6 +439,7 @@ Partial Public Class Form1
                     frmAuth.txt500Errors.Text = text.ToString
                     fiveHundred_error()
             End Select
+            wex.Response?.Close()
         Finally
             If Not myResponse Is Nothing Then myResponse.Close()
         End Try
@@ -508,7 +514,8 @@ Partial Public Class Form1
                 objStreamWriter.Close()
                 objStreamReader.Close()
             Catch wex As WebException
-                Select Case (CType(wex.Response, HttpWebResponse).StatusCode)
+                If wex.Response Is Nothing Then MsgBox(wex.Message)
+                Select Case (CType(wex.Response, HttpWebResponse)?.StatusCode)
                     Case HttpStatusCode.NotFound
 
                     Case HttpStatusCode.BadRequest
@@ -522,6 +529,7 @@ Partial Public Class Form1
                         fiveHundred_error()
 
                 End Select
+                wex.Response?.Close()
             Finally
                 If Not myResponse Is Nothing Then myResponse.Close()
             End Try
@@ -586,11 +594,11 @@ Partial Public Class Form1
         oRequest.ContentLength = cdata.Length
         ' The body is sent before the Try, so a failure while opening or writing the request
         ' stream is not handled by the WebException Catch below.
+        Try
         Dim requestStream As System.IO.Stream = oRequest.GetRequestStream()
         requestStream.Write(cdata, 0, cdata.Length)
         requestStream.Close()
 
-        Try
             'create response object using the request object
             Dim oResponse As System.Net.WebResponse = oRequest.GetResponse()
             'read in the stream to the output
@@ -624,7 +632,8 @@ Partial Public Class Form1
             oResponse.Close()
 
         Catch wex As WebException
-            Select Case (CType(wex.Response, HttpWebResponse).StatusCode)
+            If wex.Response Is Nothing Then MsgBox(wex.Message)
+            Select Case (CType(wex.Response, HttpWebResponse)?.StatusCode)
                 Case HttpStatusCode.NotFound
 
                 Case HttpStatusCode.BadRequest
@@ -638,6 +647,7 @@ Partial Public Class Form1
                     text = reader.ReadToEnd
                     frmAuth.txt500Errors.Text = text.ToString
             End Select
+            wex.Response?.Close()
         End Try
 
 
@@ -657,7 +667,7 @@ Partial Public Class Form1
         '*******************************************************************
 
 
-        strResults = "https://zalranodist" + strDataLocation + ".epicordistribution.com/odataservice/odata/view/p21_view_price_family?$filter=price_family_id  eq '" + mstrProdSwap + "'& $select=price_family_desc"
+        strResults = "https://zalranodist" + strDataLocation + ".epicordistribution.com/odataservice/odata/view/p21_view_price_family?$filter=price_family_id  eq '" + mstrProdSwap + "'&$select=price_family_desc"
         strmPayload = mstrCustomerDiscountPayload
         '*******************************************************************
 
@@ -676,11 +686,11 @@ Partial Public Class Form1
         oRequest.ContentType = "application/json" ' dont forget this
         'set length of payload
         oRequest.ContentLength = cdata.Length
+        Try
         Dim requestStream As System.IO.Stream = oRequest.GetRequestStream()
         requestStream.Write(cdata, 0, cdata.Length)
         requestStream.Close()
 
-        Try
             'create response object using the request object
             Dim oResponse As System.Net.WebResponse = oRequest.GetResponse()
             'read in the stream to the output
@@ -705,7 +715,8 @@ Partial Public Class Form1
             oResponse.Close()
 
         Catch wex As WebException
-            Select Case (CType(wex.Response, HttpWebResponse).StatusCode)
+            If wex.Response Is Nothing Then MsgBox(wex.Message)
+            Select Case (CType(wex.Response, HttpWebResponse)?.StatusCode)
                 Case HttpStatusCode.NotFound
 
                 Case HttpStatusCode.BadRequest
@@ -717,6 +728,7 @@ Partial Public Class Form1
                     text = reader.ReadToEnd
                     frmAuth.txt500Errors.Text = text.ToString
             End Select
+            wex.Response?.Close()
         End Try
 
     End Sub
@@ -734,7 +746,7 @@ Partial Public Class Form1
         '*******************************************************************
 
 
-        strResults = "https://zalranodist" + strDataLocation + ".epicordistribution.com/odataservice/odata/view/p21_view_customer?$filter=customer_id eq " + cmbBranch.Text + " & $select=class_4id"
+        strResults = "https://zalranodist" + strDataLocation + ".epicordistribution.com/odataservice/odata/view/p21_view_customer?$filter=customer_id eq " + cmbBranch.Text + "&$select=class_4id"
         strmPayload = mstrCustomerDiscountPayload
         '*******************************************************************
 
@@ -752,11 +764,11 @@ Partial Public Class Form1
         oRequest.ContentType = "application/json" ' dont forget this
         'set length of payload
         oRequest.ContentLength = cdata.Length
+        Try
         Dim requestStream As System.IO.Stream = oRequest.GetRequestStream()
         requestStream.Write(cdata, 0, cdata.Length)
         requestStream.Close()
 
-        Try
             'create response object using the request object
             Dim oResponse As System.Net.WebResponse = oRequest.GetResponse()
             'read in the stream to the output
@@ -782,7 +794,8 @@ Partial Public Class Form1
             requestStream.Close()
             oResponse.Close()
         Catch wex As WebException
-            Select Case (CType(wex.Response, HttpWebResponse).StatusCode)
+            If wex.Response Is Nothing Then MsgBox(wex.Message)
+            Select Case (CType(wex.Response, HttpWebResponse)?.StatusCode)
                 Case HttpStatusCode.NotFound
 
                 Case HttpStatusCode.BadRequest
@@ -794,6 +807,7 @@ Partial Public Class Form1
                     text = reader.ReadToEnd
                     frmAuth.txt500Errors.Text = text.ToString
             End Select
+            wex.Response?.Close()
         End Try
 
     End Sub

@@ -50,11 +50,11 @@ Partial Public Class Form1
         Dim byteArray() As Byte = System.Text.UTF8Encoding.UTF8.GetBytes(strSPOResp)
         objRequest.ContentType = "application/json" 'Content type
         objRequest.ContentLength = byteArray.Length
+        Try
         Dim objDataStream As Stream = objRequest.GetRequestStream()
         objDataStream.Write(byteArray, 0, byteArray.Length)
         objDataStream.Close()
         Dim objResp As WebResponse = Nothing
-        Try
             objResp = objRequest.GetResponse()
             Dim statusDescription = DirectCast(objResp, HttpWebResponse).StatusDescription
             objDataStream = objResp.GetResponseStream
@@ -112,7 +112,7 @@ Partial Public Class Form1
         mstrActionMethoed = "POST"
         ' OData string literals escape a single quote by doubling it, so A'B is sent as 'A''B'.
         ' mstrCol(2) must be filled before this call.
-        strPostURL = "https://zalranodist" & strDataLocation & ".epicordistribution.com/odataservice/odata/view/p21_view_discount_group?$filter=discount_group_id  eq '" & Replace(mstrCol(2), "'", "''") & "'& $select=discount_group_description"
+        strPostURL = "https://zalranodist" & strDataLocation & ".epicordistribution.com/odataservice/odata/view/p21_view_discount_group?$filter=discount_group_id  eq '" & Replace(mstrCol(2), "'", "''") & "'&$select=discount_group_description"
 
         strPostPayload = ""
         Dim objRequest = WebRequest.Create(strPostURL)
@@ -123,11 +123,11 @@ Partial Public Class Form1
         Dim byteArray() As Byte = System.Text.UTF8Encoding.UTF8.GetBytes(strSPOResp)
         objRequest.ContentType = "application/json" 'Content type
         objRequest.ContentLength = byteArray.Length
+        Try
         Dim objDataStream As Stream = objRequest.GetRequestStream()
         objDataStream.Write(byteArray, 0, byteArray.Length)
         objDataStream.Close()
         Dim objResp As WebResponse = Nothing
-        Try
             objResp = objRequest.GetResponse()
             Dim statusDescription = DirectCast(objResp, HttpWebResponse).StatusDescription
             objDataStream = objResp.GetResponseStream
@@ -150,7 +150,8 @@ Partial Public Class Form1
             objResp.Close()
         Catch e As WebException
             ' Check the response.
-            Select Case DirectCast(e.Response, HttpWebResponse).StatusCode
+            If e.Response Is Nothing Then MsgBox(e.Message)
+            Select Case DirectCast(e.Response, HttpWebResponse)?.StatusCode
                 ' A 404 is dropped without a message, and so is any status other than 400 and 500.
                 Case HttpStatusCode.NotFound
                 Case HttpStatusCode.BadRequest
@@ -162,6 +163,7 @@ Partial Public Class Form1
                     Dim ErrorStr As String = New StreamReader(e.Response.GetResponseStream()).ReadToEnd()
                     frmAuth.txt500Errors.Text = ErrorStr.ToString
             End Select
+            e.Response?.Close()
         Finally
 
         End Try
@@ -221,7 +223,7 @@ Partial Public Class Form1
         intSelCount = 0
 
         progItems.Maximum = mstSelectedPricePage.Count
-        If ListView1.Items.Count > 1 Then
+        If ListView1.Items.Count > 0 Then
             ' Every list row is compared with every selected page, so a row whose line matches two
             ' selected pages is added as a Delete row twice.
             Do Until intSelCount = ListView1.Items.Count
@@ -276,11 +278,11 @@ Partial Public Class Form1
         Dim byteArray() As Byte = System.Text.UTF8Encoding.UTF8.GetBytes(strSPOResp)
         objRequest.ContentType = "application/json" 'Content type
         objRequest.ContentLength = byteArray.Length
+        Try
         Dim objDataStream As Stream = objRequest.GetRequestStream()
         objDataStream.Write(byteArray, 0, byteArray.Length)
         objDataStream.Close()
         Dim objResp As WebResponse = Nothing
-        Try
             objResp = objRequest.GetResponse()
             Dim statusDescription = DirectCast(objResp, HttpWebResponse).StatusDescription
             objDataStream = objResp.GetResponseStream
@@ -301,7 +303,8 @@ Partial Public Class Form1
             objResp.Close()
         Catch e As WebException
             ' Check the response.
-            Select Case DirectCast(e.Response, HttpWebResponse).StatusCode
+            If e.Response Is Nothing Then MsgBox(e.Message)
+            Select Case DirectCast(e.Response, HttpWebResponse)?.StatusCode
                 Case HttpStatusCode.NotFound
                 Case HttpStatusCode.BadRequest
                     MsgBox("400 Bad Web Request")
@@ -310,6 +313,7 @@ Partial Public Class Form1
                     Dim ErrorStr As String = New StreamReader(e.Response.GetResponseStream()).ReadToEnd()
                     frmAuth.txt500Errors.Text = ErrorStr.ToString
             End Select
+            e.Response?.Close()
         Finally
         End Try
     End Sub
@@ -353,11 +357,11 @@ Partial Public Class Form1
         Dim byteArray() As Byte = System.Text.UTF8Encoding.UTF8.GetBytes(strSPOResp)
         objRequest.ContentType = "application/json" 'Content type
         objRequest.ContentLength = byteArray.Length
+        Try
         Dim objDataStream As Stream = objRequest.GetRequestStream()
         objDataStream.Write(byteArray, 0, byteArray.Length)
         objDataStream.Close()
         Dim objResp As WebResponse = Nothing
-        Try
             objResp = objRequest.GetResponse()
             Dim statusDescription = DirectCast(objResp, HttpWebResponse).StatusDescription
             objDataStream = objResp.GetResponseStream
@@ -377,6 +381,7 @@ Partial Public Class Form1
                 ' caller gets no result value, so the message box is the only sign of the missing
                 ' page.
                 MsgBox("The Selected Product Line and Discount Doesn't Exist in P21." & vbCrLf & " Please contact support to report this issue." & vbCrLf & "No price page exists for the selected Product Line: " & mstSelectedPricePage(mintSelectedSPPCount))
+                objResp.Close()
                 Exit Sub
 
             End If
@@ -388,7 +393,8 @@ Partial Public Class Form1
             objResp.Close()
         Catch e As WebException
             ' Check the response.
-            Select Case DirectCast(e.Response, HttpWebResponse).StatusCode
+            If e.Response Is Nothing Then MsgBox(e.Message)
+            Select Case DirectCast(e.Response, HttpWebResponse)?.StatusCode
                 Case HttpStatusCode.NotFound
                 Case HttpStatusCode.BadRequest
                     MsgBox("400 Bad Web Request")
@@ -397,6 +403,7 @@ Partial Public Class Form1
                     Dim ErrorStr As String = New StreamReader(e.Response.GetResponseStream()).ReadToEnd()
                     frmAuth.txt500Errors.Text = ErrorStr.ToString
             End Select
+            e.Response?.Close()
         Finally
 
         End Try
@@ -427,10 +434,10 @@ Partial Public Class Form1
         Dim byteArray() As Byte = System.Text.UTF8Encoding.UTF8.GetBytes(strSPOResp)
         objHTTP.ContentLength = byteArray.Length
 
+        Try
         Dim objDataStream As Stream = objHTTP.GetRequestStream()
         objDataStream.Write(byteArray, 0, byteArray.Length)
         objDataStream.Close()
-        Try
 
             objResponse = CType(objHTTP.GetResponse, HttpWebResponse)
             Dim statusDescription = objResponse.StatusDescription
@@ -458,7 +465,8 @@ Partial Public Class Form1
             objResponse.Close()
         Catch e As WebException
             ' Check the response.
-            Select Case DirectCast(e.Response, HttpWebResponse).StatusCode
+            If e.Response Is Nothing Then MsgBox(e.Message)
+            Select Case DirectCast(e.Response, HttpWebResponse)?.StatusCode
                 Case HttpStatusCode.NotFound
                 Case HttpStatusCode.BadRequest
                     MsgBox("400 Bad Web Request")
@@ -467,6 +475,7 @@ Partial Public Class Form1
                     Dim ErrorStr As String = New StreamReader(e.Response.GetResponseStream()).ReadToEnd()
                     frmAuth.txt500Errors.Text = ErrorStr.ToString
             End Select
+            e.Response?.Close()
         Finally
 
         End Try
@@ -490,11 +499,11 @@ Partial Public Class Form1
         Dim byteArray() As Byte = System.Text.UTF8Encoding.UTF8.GetBytes(strSPOResp)
         objRequest.ContentType = "application/json" 'Content type
         objRequest.ContentLength = byteArray.Length
+        Try
         Dim objDataStream As Stream = objRequest.GetRequestStream()
         objDataStream.Write(byteArray, 0, byteArray.Length)
         objDataStream.Close()
         Dim objResp As WebResponse = Nothing
-        Try
             objResp = objRequest.GetResponse()
             Dim statusDescription = DirectCast(objResp, HttpWebResponse).StatusDescription
             objDataStream = objResp.GetResponseStream
@@ -514,7 +523,8 @@ Partial Public Class Form1
             objResp.Close()
         Catch e As WebException
             ' Check the response.
-            Select Case DirectCast(e.Response, HttpWebResponse).StatusCode
+            If e.Response Is Nothing Then MsgBox(e.Message)
+            Select Case DirectCast(e.Response, HttpWebResponse)?.StatusCode
                 Case HttpStatusCode.NotFound
                 Case HttpStatusCode.BadRequest
                     MsgBox("400 Bad Web Request")
@@ -523,6 +533,8 @@ Partial Public Class Form1
                     Dim ErrorStr As String = New StreamReader(e.Response.GetResponseStream()).ReadToEnd()
                     frmAuth.txt500Errors.Text = ErrorStr.ToString
             End Select
+            e.Response?.Close()
+            Exit Sub
         Finally
         End Try
 
@@ -618,11 +630,11 @@ Partial Public Class Form1
         Dim byteArray() As Byte = System.Text.UTF8Encoding.UTF8.GetBytes(strSPOResp)
         objRequest.ContentType = "application/json" 'Content type
         objRequest.ContentLength = byteArray.Length
+        Try
         Dim objDataStream As Stream = objRequest.GetRequestStream()
         objDataStream.Write(byteArray, 0, byteArray.Length)
         objDataStream.Close()
         Dim objResp As WebResponse = Nothing
-        Try
             objResp = objRequest.GetResponse()
             Dim statusDescription = DirectCast(objResp, HttpWebResponse).StatusDescription
             objDataStream = objResp.GetResponseStream
@@ -642,7 +654,8 @@ Partial Public Class Form1
             objResp.Close()
         Catch e As WebException
             ' Check the response.
-            Select Case DirectCast(e.Response, HttpWebResponse).StatusCode
+            If e.Response Is Nothing Then MsgBox(e.Message)
+            Select Case DirectCast(e.Response, HttpWebResponse)?.StatusCode
                 Case HttpStatusCode.NotFound
                 Case HttpStatusCode.BadRequest
                     MsgBox("400 Bad Web Request")
@@ -651,6 +664,7 @@ Partial Public Class Form1
                     Dim ErrorStr As String = New StreamReader(e.Response.GetResponseStream()).ReadToEnd()
                     frmAuth.txt500Errors.Text = ErrorStr.ToString
             End Select
+            e.Response?.Close()
         Finally
         End Try
         ' Cleared after sending; prepare_delete_json rebuilds it for each delete.

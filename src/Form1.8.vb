@@ -36,8 +36,8 @@ Partial Public Class Form1
         mstrActionMethoed = "POST"
 
         strCustPayload = "https://tenant" & strDataLocation & ".erp-hosting.example/odataservice/odata/view/p21_view_ship_to_salesrep" & _
-            "?$filter=salesrep_id eq '" & frmTMEdit.cmbTMAccount.Text & "' & and primary_salesrep eq 'Y'" & _
-            "$select=ship_to_id"
+            "?$filter=salesrep_id eq '" & frmTMEdit.cmbTMAccount.Text & "' and primary_salesrep eq 'Y'" & _
+            "&$select=ship_to_id"
 
         strShipToId = mstrCustomerDiscountPayload
 
@@ -64,6 +64,7 @@ Partial Public Class Form1
         request.ContentLength = byteArray.Length
 
         ' Get the request stream.
+        Try
         Dim dataStream As Stream = request.GetRequestStream()
 
         ' Write the data to the request stream.
@@ -73,7 +74,6 @@ Partial Public Class Form1
         dataStream.Close()
 
         ' Get the response.
-        Try
 
             ' A non-success status code throws a WebException here, which is handled in the Catch
             ' below.
@@ -124,7 +124,8 @@ Partial Public Class Form1
 
         Catch ex As WebException
 
-            Select Case CType(ex.Response, HttpWebResponse).StatusCode
+            If ex.Response Is Nothing Then MsgBox(ex.Message)
+            Select Case CType(ex.Response, HttpWebResponse)?.StatusCode
 
                 ' A 404 is dropped with no message, and the fields keep their earlier values.
                 ' Status codes not listed here also pass without notice.
@@ -144,6 +145,7 @@ Partial Public Class Form1
                     frmAuth.txt500Errors.Text = error500.ToString
 
             End Select
+            ex.Response?.Close()
 
         End Try
 
@@ -179,13 +181,13 @@ Partial Public Class Form1
         request.ContentType = "application/json"
 
         ' Get the request stream.
+        Try
         Dim dataStream As Stream = request.GetRequestStream()
 
         ' Close the Stream object.
         dataStream.Close()
 
         ' Get the response.
-        Try
 
             Dim response As WebResponse = request.GetResponse()
 
@@ -231,7 +233,8 @@ Partial Public Class Form1
 
         Catch ex As WebException
 
-            Select Case CType(ex.Response, HttpWebResponse).StatusCode
+            If ex.Response Is Nothing Then MsgBox(ex.Message)
+            Select Case CType(ex.Response, HttpWebResponse)?.StatusCode
 
                 Case HttpStatusCode.NotFound
 
@@ -247,6 +250,7 @@ Partial Public Class Form1
                     frmAuth.txt500Errors.Text = error500.ToString
 
             End Select
+            ex.Response?.Close()
 
         End Try
 
@@ -267,7 +271,7 @@ Partial Public Class Form1
         ' ship_to_id is compared unquoted, as a number literal in the filter.
         strCustPayload = "https://tenant" & strDataLocation & ".erp-hosting.example/odataservice/odata/view/p21_view_GetCustomerShipTo" & _
             "?$filter=ship_to_id eq " & mstrCustShipTo(pintCount) & "" & _
-            "& $select=ship_to_company_name"
+            "&$select=ship_to_company_name"
 
         'Begin code for webrequest
         Dim request As WebRequest = WebRequest.Create(strCustPayload)
@@ -283,13 +287,13 @@ Partial Public Class Form1
         request.ContentType = "application/json"
 
         ' Get the request stream.
+        Try
         Dim dataStream As Stream = request.GetRequestStream()
 
         ' Close the Stream object.
         dataStream.Close()
 
         ' Get the response.
-        Try
 
             Dim response As WebResponse = request.GetResponse()
 
@@ -339,7 +343,8 @@ Partial Public Class Form1
 
         Catch ex As WebException
 
-            Select Case CType(ex.Response, HttpWebResponse).StatusCode
+            If ex.Response Is Nothing Then MsgBox(ex.Message)
+            Select Case CType(ex.Response, HttpWebResponse)?.StatusCode
 
                 Case HttpStatusCode.NotFound
 
@@ -355,6 +360,7 @@ Partial Public Class Form1
                     frmAuth.txt500Errors.Text = error500.ToString
 
             End Select
+            ex.Response?.Close()
 
         End Try
         ' This runs even after a WebException. The label shows the total number of items in the
@@ -401,11 +407,11 @@ Partial Public Class Form1
             ' them and is used to read both arrays.
             For Each test In mstrCustomerNameSpecial
 
-                ' The combo text is still encoded here, so entries in mstrCustomerNameSpecial only
-                ' match if they are stored in the same encoded form. If several entries match, the
-                ' last one builds the URL. If none match, strCustPayload stays empty and
-                ' WebRequest.Create throws before any request goes out.
-                If mstrCustomerNameSpecial(intcount) = cmbCustName.Text Then
+                ' The combo text is still encoded here, so it is decoded for the comparison with the
+                ' plain names in mstrCustomerNameSpecial. If several entries match, the last one
+                ' builds the URL. If none match, strCustPayload stays empty and WebRequest.Create
+                ' throws before any request goes out.
+                If mstrCustomerNameSpecial(intcount) = Uri.UnescapeDataString(cmbCustName.Text).Replace("''", "'") Then
                     strCustPayload = "https://tenant" & strDataLocation & ".erp-hosting.example/odataservice/odata/view/p21_view_GetCustomerShipTo" & _
                     "?$filter=ship_to_id eq " & mstrCustomerIDSpecial(intcount) & "" & _
                     "&$select=ship_to_id,customer_id"
@@ -447,13 +453,13 @@ Partial Public Class Form1
         request.ContentType = "application/json"
 
         ' Get the request stream.
+        Try
         Dim dataStream As Stream = request.GetRequestStream()
 
         ' Close the Stream object.
         dataStream.Close()
 
         ' Get the response.
-        Try
 
             Dim response As WebResponse = request.GetResponse()
 
@@ -496,7 +502,8 @@ Partial Public Class Form1
 
         Catch ex As WebException
 
-            Select Case CType(ex.Response, HttpWebResponse).StatusCode
+            If ex.Response Is Nothing Then MsgBox(ex.Message)
+            Select Case CType(ex.Response, HttpWebResponse)?.StatusCode
 
                 Case HttpStatusCode.NotFound
 
@@ -512,6 +519,7 @@ Partial Public Class Form1
                     frmAuth.txt500Errors.Text = error500.ToString
 
             End Select
+            ex.Response?.Close()
 
         End Try
 
@@ -562,7 +570,7 @@ Partial Public Class Form1
 
         strCustPayload = "https://tenant" & strDataLocation & ".erp-hosting.example/odataservice/odata/view/p21_view_price_book" & _
             "?$filter=price_book_id eq '" & txtID.Text & "'" & _
-            "& $select=price_book_uid"
+            "&$select=price_book_uid"
 
         'Begin code for webrequest
         Dim request As WebRequest = WebRequest.Create(strCustPayload)
@@ -578,13 +586,13 @@ Partial Public Class Form1
         request.ContentType = "application/json"
 
         ' Get the request stream.
+        Try
         Dim dataStream As Stream = request.GetRequestStream()
 
         ' Close the Stream object.
         dataStream.Close()
 
         ' Get the response.
-        Try
 
             Dim response As WebResponse = request.GetResponse()
 
@@ -629,7 +637,8 @@ Partial Public Class Form1
 
         Catch ex As WebException
 
-            Select Case CType(ex.Response, HttpWebResponse).StatusCode
+            If ex.Response Is Nothing Then MsgBox(ex.Message)
+            Select Case CType(ex.Response, HttpWebResponse)?.StatusCode
 
                 Case HttpStatusCode.NotFound
 
@@ -645,6 +654,7 @@ Partial Public Class Form1
                     frmAuth.txt500Errors.Text = error500.ToString
 
             End Select
+            ex.Response?.Close()
 
         End Try
 
@@ -664,7 +674,7 @@ Partial Public Class Form1
         ' The UID is inserted unquoted, as a number literal.
         strCustPayload = "https://tenant" & strDataLocation & ".erp-hosting.example/odataservice/odata/view/p21_view_price_page_x_book" & _
             "?$filter=price_book_uid eq " & mstrPriceBookUID & "" & _
-            "& $select=price_page_uid"
+            "&$select=price_page_uid"
 
         'Begin code for webrequest
         Dim request As WebRequest = WebRequest.Create(strCustPayload)
@@ -680,13 +690,13 @@ Partial Public Class Form1
         request.ContentType = "application/json"
 
         ' Get the request stream.
+        Try
         Dim dataStream As Stream = request.GetRequestStream()
 
         ' Close the Stream object.
         dataStream.Close()
 
         ' Get the response.
-        Try
 
             Dim response As WebResponse = request.GetResponse()
 
@@ -711,6 +721,7 @@ Partial Public Class Form1
 
 
                 If response2.Rows.Count > 0 Then
+                    ReDim Preserve mstrPricePageUID(intcount)
                     mstrPricePageUID(intcount) = (response2.Rows(intcount)(0))
 
                 End If
@@ -729,7 +740,8 @@ Partial Public Class Form1
 
         Catch ex As WebException
 
-            Select Case CType(ex.Response, HttpWebResponse).StatusCode
+            If ex.Response Is Nothing Then MsgBox(ex.Message)
+            Select Case CType(ex.Response, HttpWebResponse)?.StatusCode
 
                 Case HttpStatusCode.NotFound
 
@@ -745,6 +757,7 @@ Partial Public Class Form1
                     frmAuth.txt500Errors.Text = error500.ToString
 
             End Select
+            ex.Response?.Close()
 
         End Try
 
@@ -764,6 +777,7 @@ Partial Public Class Form1
         ' Cleared first, so a book with no pages leaves this as Nothing. get_supporting_data then
         ' skips the list instead of showing the previous book's pages.
         mstrPricePageUIDs = Nothing
+        mstrPriceBookId = ""
         Dim strShipToId As String = ""
         Dim strCustPayload As String = ""
         Dim mstrPricePageUID As String
@@ -797,6 +811,7 @@ Partial Public Class Form1
         request.ContentLength = byteArray.Length
 
         ' Get the request stream.
+        Try
         Dim dataStream As Stream = request.GetRequestStream()
 
         ' Write the data to the request stream.
@@ -806,7 +821,6 @@ Partial Public Class Form1
         dataStream.Close()
 
         ' Get the response.
-        Try
 
             Dim response As WebResponse = request.GetResponse()
 
@@ -830,7 +844,7 @@ Partial Public Class Form1
             If response2.Rows.Count > 0 Then
                 ReDim Preserve mstSelectedPricePageUIDResponse(mintSelectedSPPCount)
                 ' Column 1 is row_status_flag. The book UID is kept only when the flag is "704".
-                ' Otherwise mstrPriceBookId keeps whatever value it had before.
+                ' Otherwise mstrPriceBookId stays empty.
                 strNDS704Id = (response2.Rows(0)(1).ToString())
                 If strNDS704Id = "704" Then
                     mstrPriceBookId = (response2.Rows(0)(0))
@@ -846,7 +860,8 @@ Partial Public Class Form1
 
         Catch ex As WebException
 
-            Select Case CType(ex.Response, HttpWebResponse).StatusCode
+            If ex.Response Is Nothing Then MsgBox(ex.Message)
+            Select Case CType(ex.Response, HttpWebResponse)?.StatusCode
 
                 Case HttpStatusCode.NotFound
 
@@ -862,6 +877,7 @@ Partial Public Class Form1
                     frmAuth.txt500Errors.Text = error500.ToString
 
             End Select
+            ex.Response?.Close()
 
         End Try
 
@@ -909,6 +925,7 @@ Partial Public Class Form1
         request.ContentLength = byteArray.Length
 
         ' Get the request stream.
+        Try
         Dim dataStream As Stream = request.GetRequestStream()
 
         ' Write the data to the request stream.
@@ -918,7 +935,6 @@ Partial Public Class Form1
         dataStream.Close()
 
         ' Get the response.
-        Try
 
             Dim response As WebResponse = request.GetResponse()
 
@@ -959,7 +975,8 @@ Partial Public Class Form1
 
         Catch ex As WebException
 
-            Select Case CType(ex.Response, HttpWebResponse).StatusCode
+            If ex.Response Is Nothing Then MsgBox(ex.Message)
+            Select Case CType(ex.Response, HttpWebResponse)?.StatusCode
 
                 Case HttpStatusCode.NotFound
 
@@ -975,6 +992,7 @@ Partial Public Class Form1
                     frmAuth.txt500Errors.Text = error500.ToString
 
             End Select
+            ex.Response?.Close()
 
         End Try
 

@@ -78,11 +78,11 @@ Partial Public Class Form1
         ' ContentLength has to be set before GetRequestStream. It is 0 here, because the JSON body
         ' is empty.
         myHttpWebRequest4.ContentLength = bytes.Length
+        Try
         newStream = myHttpWebRequest4.GetRequestStream
         newStream.Write(bytes, 0, bytes.Length)
         newStream.Close()
 
-        Try
             myHttpWebResponse = myHttpWebRequest4.GetResponse()
             strE = myHttpWebResponse.StatusDescription
 
@@ -112,9 +112,8 @@ Partial Public Class Form1
                     ' get_price_family_desc builds its filter from it. The description then
                     ' overwrites it.
                     mstrCol(2) = dgProducts.Rows(0).Item(2)
+                    mstrPriceFamilyDesc = ""
                     Call get_price_family_desc()
-                    ' If the family lookup found no row, mstrPriceFamilyDesc keeps the value left
-                    ' from an earlier page.
                     mstrCol(2) = mstrPriceFamilyDesc
                 Else
 
@@ -125,7 +124,7 @@ Partial Public Class Form1
                     Dim parts() As String = strF.Split(delimiters)
 
                     Dim part1 As String = parts(0)
-                    Dim part2 As String = parts(1)
+                    Dim part2 As String = If(parts.Length > 1, parts(1), "")
                     mstrCol(2) = parts(0)
                     Call get_discount_group()
                     mstrCol(2) = mstrDiscGrpDesc
@@ -137,7 +136,7 @@ Partial Public Class Form1
                 mstrCol(3) = (mstrSSPDetail(2) * 1).ToString("##,#0.00")
                 ' The discount is the complement of the multiplier as a percentage. For example,
                 ' (1 - 0.65) * 100 gives "35.00".
-                mstrCol(4) = ((1 - mstrSSPDetail(2)) * 100).ToString("##,###.00")
+                mstrCol(4) = ((1 - mstrSSPDetail(2)) * 100).ToString("##,##0.00")
 
                 lvi = New ListViewItem(mstrCol)
 
@@ -164,7 +163,8 @@ Partial Public Class Form1
 
             ' A 400 response shows a message box. A 404 is ignored. A 500 response body is copied
             ' into frmAuth.txt500Errors. Other status codes fall through with nothing shown.
-            Select Case CType(wexc.Response, HttpWebResponse).StatusCode
+            If wexc.Response Is Nothing Then MsgBox(wexc.Message)
+            Select Case CType(wexc.Response, HttpWebResponse)?.StatusCode
                 Case System.Net.HttpStatusCode.BadRequest
                     MsgBox("400 Bad Web Request")
                 Case System.Net.HttpStatusCode.NotFound
@@ -173,6 +173,7 @@ Partial Public Class Form1
                     Dim strEC4 As String = New StreamReader(wexc.Response.GetResponseStream()).ReadToEnd()
                     frmAuth.txt500Errors.Text = strEC4.ToString
             End Select
+            wexc.Response?.Close()
         End Try
 
     End Sub
@@ -210,11 +211,11 @@ Partial Public Class Form1
 
         myHttpWebRequest4.ContentType = "application/json"
         myHttpWebRequest4.ContentLength = bytes.Length
+        Try
         newStream = myHttpWebRequest4.GetRequestStream
         newStream.Write(bytes, 0, bytes.Length)
         newStream.Close()
 
-        Try
             myHttpWebResponse = myHttpWebRequest4.GetResponse()
             strE = myHttpWebResponse.StatusDescription
 
@@ -242,7 +243,8 @@ Partial Public Class Form1
 
         Catch wexc As WebException
 
-            Select Case CType(wexc.Response, HttpWebResponse).StatusCode
+            If wexc.Response Is Nothing Then MsgBox(wexc.Message)
+            Select Case CType(wexc.Response, HttpWebResponse)?.StatusCode
                 Case System.Net.HttpStatusCode.BadRequest
                     MsgBox("400 Bad Web Request")
                 Case System.Net.HttpStatusCode.NotFound
@@ -251,6 +253,7 @@ Partial Public Class Form1
                     Dim strEC3 As String = New StreamReader(wexc.Response.GetResponseStream()).ReadToEnd()
                     frmAuth.txt500Errors.Text = strEC3.ToString
             End Select
+            wexc.Response?.Close()
         End Try
     End Sub
     Private Sub Button3_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
@@ -289,9 +292,9 @@ Partial Public Class Form1
             myHttpWebRequest8.Headers.Add("Authorization", "Bearer " & mstrToken)
             myHttpWebRequest8.Method = mstrActionMethoed
             myHttpWebRequest8.ContentType = "application/json"
+            Try
             newStream = myHttpWebRequest8.GetRequestStream
             newStream.Close()
-            Try
                 myHttpWebResponse = myHttpWebRequest8.GetResponse()
                 strE = myHttpWebResponse.StatusDescription
                 newStream = myHttpWebResponse.GetResponseStream()
@@ -322,7 +325,8 @@ Partial Public Class Form1
 
             Catch wexc As WebException
 
-                Select Case CType(wexc.Response, HttpWebResponse).StatusCode
+                If wexc.Response Is Nothing Then MsgBox(wexc.Message)
+                Select Case CType(wexc.Response, HttpWebResponse)?.StatusCode
                     Case System.Net.HttpStatusCode.BadRequest
                         MsgBox("400 Bad Web Request")
                     Case System.Net.HttpStatusCode.NotFound
@@ -331,6 +335,7 @@ Partial Public Class Form1
                         Dim strEC2 As String = New StreamReader(wexc.Response.GetResponseStream()).ReadToEnd()
                         frmAuth.txt500Errors.Text = strEC2.ToString
                 End Select
+                wexc.Response?.Close()
             End Try
             intCount = intCount + 1
         Next
@@ -361,9 +366,9 @@ Partial Public Class Form1
         myHttpWebRequest.Headers.Add("Authorization", "Bearer " & mstrToken)
         myHttpWebRequest.Method = mstrActionMethoed
         myHttpWebRequest.ContentType = "application/json"
+        Try
         newStream = myHTTPWebrequest.GetRequestStream
         newStream.Close()
-        Try
             myHttpWebResponse = myHttpWebRequest.GetResponse()
             strE = myHttpWebResponse.StatusDescription
             newStream = myHttpWebResponse.GetResponseStream()
@@ -498,7 +503,8 @@ Partial Public Class Form1
 
         Catch wexc As WebException
 
-            Select Case CType(wexc.Response, HttpWebResponse).StatusCode
+            If wexc.Response Is Nothing Then MsgBox(wexc.Message)
+            Select Case CType(wexc.Response, HttpWebResponse)?.StatusCode
                 Case System.Net.HttpStatusCode.BadRequest
                     MsgBox("400 Bad Web Request")
                 Case System.Net.HttpStatusCode.NotFound
@@ -508,6 +514,7 @@ Partial Public Class Form1
                     Dim strEC1 As String = New StreamReader(wexc.Response.GetResponseStream()).ReadToEnd()
                     frmAuth.txt500Errors.Text = strEC1.ToString
             End Select
+            wexc.Response?.Close()
             ' The row counter is reset only when a request fails.
             mintCount = 0
         End Try

@@ -61,7 +61,11 @@ Partial Public Class Form1
     Public mstrUDFRecordsURL As String = "https://zalranodist" & strDataLocation & ".epicordistribution.com/api/extensibility/userdefinedfields/tables/oe_hdr_ud"
     Public mstrV2ServicesURL As String = "https://zalranodist" & strDataLocation & ".epicordistribution.com/uiserver0/api/v2/services"
     Public mstrTokenURL As String = "https://zalranodist" & strDataLocation & ".epicordistribution.com/api/security/token/V2"
-    Public mstrSPPUrl As String = "https://zalranodist" & strDataLocation & ".epicordistribution.com/odataservice/odata/view/p21_view_price_page?$filter=description  eq '" & mstrSPPID & "' $select=price_page_uid, description, calculation_value1"
+    Public ReadOnly Property mstrSPPUrl As String
+        Get
+            Return "https://zalranodist" & strDataLocation & ".epicordistribution.com/odataservice/odata/view/p21_view_price_page?$filter=description  eq '" & mstrSPPID & "'&$select=price_page_uid, description, calculation_value1"
+        End Get
+    End Property
     Public mstrSPPTokenUrl As String = ""
     Public mstrSPPKey As String = ""
     Public mstrSPPToken As String = ""

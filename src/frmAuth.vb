@@ -5,10 +5,10 @@ Public Class frmAuth
         Dim ini As String() = New String(2) {}
         ini(0) = txtConsumer.Text
         ini(1) = txtConsumerKey.Text
-        ' False overwrites the file, so ini.csv ends up with just one line: consumer, then key.
-        ' The relative name resolves against the current working directory.
+        ' False overwrites the file, so ini.csv ends up with just one line, in the field order
+        ' read_ini_file reads. The relative name resolves against the current working directory.
         Dim writer As StreamWriter = My.Computer.FileSystem.OpenTextFileWriter("ini.csv", False)
-        writer.WriteLine(ini(0) & "," & ini(1))
+        writer.WriteLine(ini(0) & "," & ini(1) & "," & txtAuthDatabase.Text & "," & txtSPPKey.Text & "," & txtV2Family.Text & "," & txtV2DiscGrp.Text & "," & txtV2Customer.Text & "," & txtV2SalesRepKey.Text & "," & txtV2CusShp2Key.Text & "," & txtlV2MultiKey.Text)
         writer.Close()
         MsgBox("Save Complete")
         Me.Close()

@@ -43,8 +43,8 @@ Public Class frmPageList
     ''' matched page.
     ''' </summary>
     Dim mstrSelectedPageDetail() As String
-    Dim mstrShipToIDList() As String
-    Dim mstrCustIDList() As String
+    Dim mstrShipToIDList() As String = {}
+    Dim mstrCustIDList() As String = {}
     Dim mstrCustShiptoIDList() As String
 
     Private Sub frmPageList_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -133,9 +133,9 @@ Public Class frmPageList
                 If mstrSelectedPageDetail(2) IsNot Nothing Then
                     arrRow(4) = mstrSelectedPageDetail(2).ToString
                     ' Disc is the multiplier as a percent off: 0.65 gives (1 - 0.65) * 100 =
-                    ' "35.00". A multiplier of 1 gives ".00", because the format has no required
-                    ' integer digit. Column 5 stays empty when no multiplier was found.
-                    arrRow(5) = ((1.0 - mstrSelectedPageDetail(2)) * 100.0).ToString("##,###.00")
+                    ' "35.00", and a multiplier of 1 gives "0.00". Column 5 stays empty when no
+                    ' multiplier was found.
+                    arrRow(5) = ((1.0 - mstrSelectedPageDetail(2)) * 100.0).ToString("##,##0.00")
                 Else
                     arrRow(4) = "Nothing"
                 End If
@@ -197,10 +197,10 @@ Public Class frmPageList
         httpWReq.ContentType = "application/json"
         httpWReq.ContentLength = bytes.Length
 
+        Try
         Dim newStream As System.IO.Stream = httpWReq.GetRequestStream()
         newStream.Write(bytes, 0, bytes.Length)
         newStream.Close()
-        Try
             Dim response As WebResponse = httpWReq.GetResponse
             Dim WebResponse As String = CType(response, HttpWebResponse).StatusDescription
             newStream = response.GetResponseStream
@@ -224,6 +224,7 @@ Public Class frmPageList
             Else
                 ' With no pages for this price book, get_supporting_data is skipped and the detail
                 ' slots keep what the caller left there.
+                response.Close()
                 Exit Sub
             End If
 
@@ -233,7 +234,8 @@ Public Class frmPageList
             response.Close()
 
         Catch ex As WebException
-            Select Case CType(ex.Response, HttpWebResponse).StatusCode
+            If ex.Response Is Nothing Then MsgBox(ex.Message)
+            Select Case CType(ex.Response, HttpWebResponse)?.StatusCode
                 Case HttpStatusCode.NotFound
                 Case HttpStatusCode.BadRequest
                     MsgBox("400 Bad Web Request")
@@ -242,6 +244,7 @@ Public Class frmPageList
                     Dim exResp As String = New StreamReader(ex.Response.GetResponseStream()).ReadToEnd()
                     frmAuth.txt500Errors.Text = exResp.ToString
             End Select
+            ex.Response?.Close()
         End Try
         Call get_supporting_data()
     End Sub
@@ -285,9 +288,9 @@ Public Class frmPageList
         httpWReq.Headers.Add("Authorization", "Bearer " + Form1.mstrToken)
         httpWReq.Method = mstrActionMethoed
         httpWReq.ContentType = "application/json"
+        Try
         Dim newStream As System.IO.Stream = httpWReq.GetRequestStream()
         newStream.Close()
-        Try
             Dim response As WebResponse = httpWReq.GetResponse
             Dim WebResponse As String = CType(response, HttpWebResponse).StatusDescription
             newStream = response.GetResponseStream
@@ -327,7 +330,8 @@ Public Class frmPageList
             response.Close()
 
         Catch ex As WebException
-            Select Case CType(ex.Response, HttpWebResponse).StatusCode
+            If ex.Response Is Nothing Then MsgBox(ex.Message)
+            Select Case CType(ex.Response, HttpWebResponse)?.StatusCode
                 Case HttpStatusCode.NotFound
                 Case HttpStatusCode.BadRequest
                     MsgBox("400 Bad Web Request")
@@ -336,6 +340,7 @@ Public Class frmPageList
                     Dim exResp As String = New StreamReader(ex.Response.GetResponseStream()).ReadToEnd()
                     frmAuth.txt500Errors.Text = exResp.ToString
             End Select
+            ex.Response?.Close()
         End Try
     End Sub
     Private Sub get_pricebook_uid()
@@ -346,6 +351,7 @@ Public Class frmPageList
         Dim page As String = ""
         Dim arrRow() As String
         mstrActionMethoed = "POST"
+        mstrPriceBookId = ""
 
         ' The price book is looked up by a price_book_id equal to the customer ID, quoted as a
         ' string literal. The later page lookups filter numeric UIDs unquoted.
@@ -364,10 +370,10 @@ Public Class frmPageList
         httpWReq.ContentType = "application/json"
         httpWReq.ContentLength = bytes.Length
 
+        Try
         Dim newStream As System.IO.Stream = httpWReq.GetRequestStream()
         newStream.Write(bytes, 0, bytes.Length)
         newStream.Close()
-        Try
             Dim response As WebResponse = httpWReq.GetResponse
             Dim WebResponse As String = CType(response, HttpWebResponse).StatusDescription
             newStream = response.GetResponseStream
@@ -395,7 +401,8 @@ Public Class frmPageList
             response.Close()
 
         Catch ex As WebException
-            Select Case CType(ex.Response, HttpWebResponse).StatusCode
+            If ex.Response Is Nothing Then MsgBox(ex.Message)
+            Select Case CType(ex.Response, HttpWebResponse)?.StatusCode
                 Case HttpStatusCode.NotFound
                 Case HttpStatusCode.BadRequest
                     MsgBox("400 Bad Web Request")
@@ -404,6 +411,7 @@ Public Class frmPageList
                     Dim exResp As String = New StreamReader(ex.Response.GetResponseStream()).ReadToEnd()
                     frmAuth.txt500Errors.Text = exResp.ToString
             End Select
+            ex.Response?.Close()
         End Try
 
         Call get_all_page_UIDs()
@@ -426,9 +434,9 @@ Public Class frmPageList
         httpWReq.Headers.Add("Authorization", "Bearer " + Form1.mstrToken)
         httpWReq.Method = mstrActionMethoed
         httpWReq.ContentType = "application/json"
+        Try
         Dim newStream As System.IO.Stream = httpWReq.GetRequestStream()
         newStream.Close()
-        Try
             Dim response As System.Net.WebResponse = httpWReq.GetResponse
             Dim WebResponse As String = CType(response, System.Net.HttpWebResponse).StatusDescription
             newStream = response.GetResponseStream
@@ -455,7 +463,8 @@ Public Class frmPageList
             newStream.Close()
             response.Close()
         Catch ex As System.Net.WebException
-            Select Case CType(ex.Response, System.Net.HttpWebResponse).StatusCode
+            If ex.Response Is Nothing Then MsgBox(ex.Message)
+            Select Case CType(ex.Response, System.Net.HttpWebResponse)?.StatusCode
                 Case System.Net.HttpStatusCode.NotFound
                 Case System.Net.HttpStatusCode.BadRequest
                     MsgBox("400 Bad Web Request")
@@ -464,6 +473,7 @@ Public Class frmPageList
                     Dim exResp As String = New System.IO.StreamReader(ex.Response.GetResponseStream()).ReadToEnd()
                     frmAuth.txt500Errors.Text = exResp.ToString
             End Select
+            ex.Response?.Close()
         End Try
 
     End Sub
@@ -552,9 +562,9 @@ Public Class frmPageList
         httpWReq.Headers.Add("Authorization", "Bearer " + Form1.mstrToken)
         httpWReq.Method = "POST"
         httpWReq.ContentType = "application/json"
+        Try
         Dim newStream As System.IO.Stream = httpWReq.GetRequestStream()
         newStream.Close()
-        Try
             Dim response As System.Net.WebResponse = httpWReq.GetResponse
             Dim WebResponse As String = CType(response, System.Net.HttpWebResponse).StatusDescription
             newStream = response.GetResponseStream
@@ -584,7 +594,8 @@ Public Class frmPageList
             newStream.Close()
             response.Close()
         Catch ex As System.Net.WebException
-            Select Case CType(ex.Response, System.Net.HttpWebResponse).StatusCode
+            If ex.Response Is Nothing Then MsgBox(ex.Message)
+            Select Case CType(ex.Response, System.Net.HttpWebResponse)?.StatusCode
                 Case System.Net.HttpStatusCode.NotFound
                 Case System.Net.HttpStatusCode.BadRequest
                     MsgBox("400 Bad Web Request")
@@ -593,6 +604,7 @@ Public Class frmPageList
                     Dim exResp As String = New System.IO.StreamReader(ex.Response.GetResponseStream()).ReadToEnd()
                     frmAuth.txt500Errors.Text = exResp.ToString
             End Select
+            ex.Response?.Close()
         End Try
 
         Call call_GetCustomerID_by_Ship_to()
@@ -615,9 +627,9 @@ Public Class frmPageList
             Dim tok As String = Form1.mstrToken
             httpWReq.Method = "POST"
             httpWReq.ContentType = "application/json"
+            Try
             Dim newStream As System.IO.Stream = httpWReq.GetRequestStream()
             newStream.Close()
-            Try
                 Dim response As System.Net.WebResponse = httpWReq.GetResponse
                 Dim WebResponse As String = CType(response, System.Net.HttpWebResponse).StatusDescription
                 newStream = response.GetResponseStream
@@ -654,7 +666,8 @@ Public Class frmPageList
                 newStream.Close()
                 response.Close()
             Catch ex As System.Net.WebException
-                Select Case CType(ex.Response, System.Net.HttpWebResponse).StatusCode
+                If ex.Response Is Nothing Then MsgBox(ex.Message)
+                Select Case CType(ex.Response, System.Net.HttpWebResponse)?.StatusCode
                     Case System.Net.HttpStatusCode.NotFound
                     Case System.Net.HttpStatusCode.BadRequest
                         MsgBox("400 Bad Web Request")
@@ -663,6 +676,7 @@ Public Class frmPageList
                         Dim exResp As String = New System.IO.StreamReader(ex.Response.GetResponseStream()).ReadToEnd()
                         frmAuth.txt500Errors.Text = exResp.ToString
                 End Select
+                ex.Response?.Close()
             End Try
             progDiscounts.Visible = True
             ' The combo stays disabled until every customer ID is collected, so no product can be

@@ -408,7 +408,7 @@ Public Class frmPrintAgDiscount
         Loop
 
         ' The widths set here are the ones PrintDetails uses for the printed cells.
-        ListView3.Columns(1).AutoResize(ColumnHeaderAutoResizeStyle.HeaderSize)
+        ListView3.Columns(1).AutoResize(ColumnHeaderAutoResizeStyle.ColumnContent)
         ListView3.Columns(2).AutoResize(ColumnHeaderAutoResizeStyle.HeaderSize)
 
         Label2.Text = intCount
@@ -446,10 +446,10 @@ Public Class frmPrintAgDiscount
         Dim byteArray1 As Byte() = System.Text.UTF8Encoding.UTF8.GetBytes(postData1)
         request2.ContentType = "application/json"
         request2.ContentLength = byteArray1.Length
+        Try
         Dim dataStream1 As System.IO.Stream = request2.GetRequestStream
         dataStream1.Write(byteArray1, 0, byteArray1.Length)
         dataStream1.Close()
-        Try
             Dim myHttpWebResponse2 As HttpWebResponse = request2.GetResponse()
             Dim strStatus As String = myHttpWebResponse2.StatusDescription
             Dim streamResponse2 As System.IO.Stream = myHttpWebResponse2.GetResponseStream()
@@ -468,9 +468,10 @@ Public Class frmPrintAgDiscount
             streamResponse2.Close()
             myHttpWebResponse2.Close()
         Catch ex As System.Net.WebException
-            Dim statusCode As HttpStatusCode = DirectCast(ex.Response, HttpWebResponse).StatusCode
+            If ex.Response Is Nothing Then MsgBox(ex.Message)
+            Dim statusCode As HttpStatusCode? = DirectCast(ex.Response, HttpWebResponse)?.StatusCode
 
-            Select Case DirectCast(ex.Response, HttpWebResponse).StatusCode
+            Select Case DirectCast(ex.Response, HttpWebResponse)?.StatusCode
                 ' A 404 returns quietly, a 400 shows a message, and a 500 copies the response body
                 ' into frmAuth.txt500Errors. Other statuses are not reported.
                 Case HttpStatusCode.NotFound ' 404
@@ -484,6 +485,7 @@ Public Class frmPrintAgDiscount
                     Dim str14 As String = reader61.ReadToEnd()
                     frmAuth.txt500Errors.Text = str14.ToString
             End Select
+            ex.Response?.Close()
         End Try
     End Sub
 End Class

@@ -35,6 +35,7 @@ Public Class frmPrintList
         ' Preview renders through the same PrintDocument and counters, and they are reset when it
         ' finishes, so a later print starts clean.
         printpreview.ShowDialog()
+        printpreview.Dispose()
     End Sub
 
     Private Sub frmPrintList_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing

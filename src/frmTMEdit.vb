@@ -32,7 +32,7 @@ Public Class frmTMEdit
                     Write(1, txtTMPhone.Text)
                     Write(1, txtSMTPHost.Text)
                     Write(1, txtSMTPUser.Text)
-                    Write(1, txtSMTPPassword.Text)
+                    Write(1, Convert.ToBase64String(System.Security.Cryptography.ProtectedData.Protect(System.Text.Encoding.UTF8.GetBytes(txtSMTPPassword.Text), Nothing, System.Security.Cryptography.DataProtectionScope.CurrentUser)))
                     Write(1, txtPort.Text)
                     Write(1, txtSMTPFrom.Text)
 

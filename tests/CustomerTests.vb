@@ -67,6 +67,33 @@ Public Class CustomerTests
     End Sub
 
     <Test>
+    Public Sub ACustomerWithoutAPriceBookShowsNoPagesOfThePreviousOne()
+        Dim form1 = start_program("1105")
+        choose(form1, "Lakeside Cabinets")
+        Assert.Greater(form1.ListView1.Items.Count, 0)
+        ' Its name holds SELECT and "&", so it is looked up by its ship-to id.
+        choose(form1, "Select Bath & Tile")
+        Assert.AreEqual("10050", form1.txtID.Text)
+        Assert.AreEqual(0, form1.ListView1.Items.Count)
+    End Sub
+
+    <Test>
+    Public Sub ALookupThatGetsNoAnswerIsReportedAndTheProgramGoesOn()
+        Dim form1 = start_program()
+        choose(form1, "Harbor Kitchen & Bath")
+        ' The lookups built from strDataLocation then name hosts that do not resolve.
+        form1.strDataLocation = "-down"
+        form1.cmbBranch.Enabled = True
+        form1.cmbBranch.Items.Add("10020")
+        form1.cmbBranch.Focus()
+        pump(100)
+        form1.cmbBranch.SelectedIndex = 0
+        pump()
+        Assert.IsTrue(Seen.Any(Function(m) m.Contains("NameResolutionFailure")))
+        Assert.IsFalse(form1.IsDisposed)
+    End Sub
+
+    <Test>
     Public Sub ChangingTheShipToReloadsAddressNameAndList()
         Dim form1 = start_program()
         choose(form1, "Harbor Kitchen & Bath")
@@ -166,6 +193,18 @@ Public Class CustomerTests
         CollectionAssert.DoesNotContain(pages, "1012")
         CollectionAssert.IsSubsetOf({"PL-AQF0B", "PL-BAY0D"}, column(form1.ListView1, 1))
         CollectionAssert.DoesNotContain(column(form1.ListView1, 1), "PL-BAY0B")
+        ' A list holding a single page of the line has that page replaced too.
+        form1 = start_program("1105")
+        choose(form1, "Lakeside Cabinets")
+        form1.tbStrip.SelectedTab = form1.TabPage2
+        pump()
+        form1.RadCab6.PerformClick()
+        pump()
+        form1.radCab1.PerformClick()
+        pump()
+        form1.btnSubmit.PerformClick()
+        pump()
+        CollectionAssert.AreEqual({"1021"}, book_pages("10040"))
     End Sub
 
     <Test>

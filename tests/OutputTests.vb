@@ -75,6 +75,14 @@ Public Class OutputTests
         Dim export = File.ReadAllLines("excel_export.csv")
         Assert.AreEqual("""Product"",""Customer ID"",""Customer"",""Price Page"",""Mult"",""Disc""", export(0))
         CollectionAssert.Contains(export, """Bayside Sinks"",""10030"",""Summit Builders"",""PL-BAY0C"",""0.75"",""25.00""")
+        ' A customer without a price book after one with a book shows no page.
+        start_program("1105")
+        P.Forms.Form1.Button3.PerformClick()
+        pump()
+        P.Forms.frmPageList.cmbProduct.SelectedItem = "Cedar Ridge Cabinets"
+        pump()
+        Dim last = P.Forms.frmPageList.lstVuProducts.Items.Cast(Of ListViewItem)().Last()
+        CollectionAssert.AreEqual({"10050", "Select Bath & Tile", "", "Nothing"}, last.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Skip(1).Take(4).Select(Function(s) s.Text))
     End Sub
 
     <Test>
@@ -127,9 +135,13 @@ Public Class OutputTests
         Assert.AreEqual("86400", auth.txtExpire.Text)
         auth.txtConsumer.Text = "pricing"
         auth.txtConsumerKey.Text = "key-1"
+        auth.txtAuthDatabase.Text = "P21Play"
         CustomerTests.raise(auth.btnSave, "OnClick", EventArgs.Empty)
         pump()
-        Assert.AreEqual("pricing,key-1", File.ReadAllText("ini.csv").Trim())
+        Assert.AreEqual("pricing,key-1,P21Play,,,,,,,", File.ReadAllText("ini.csv").Trim())
+        ' Read back, the saved line keeps every field.
+        P.Forms.frmAuth.read_ini_file()
+        Assert.AreEqual("Database: P21Play", form1.lblDatabase.Text)
     End Sub
 
     <Test>
@@ -150,5 +162,6 @@ Public Class OutputTests
         StringAssert.Contains("Subject: Zalrano Restrictions_Upload Matrix File for TM:1001", sent)
         StringAssert.Contains("pricing.admin@distributor.example", sent)
         StringAssert.Contains("zalrano_restrictions_upload_10030.csv", sent)
+        CollectionAssert.Contains(Seen, "Your email was sucessully sent")
     End Sub
 End Class

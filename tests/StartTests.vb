@@ -30,6 +30,7 @@ Public Class StartTests
         Dim dir = new_folder(Nothing)
         run_process("save-settings", dir, True)
         StringAssert.StartsWith("""1001"",""Pat Rivera"",""1 Main St""", File.ReadAllText(Path.Combine(dir, "source_7.pmx")))
+        StringAssert.DoesNotContain("mailpass", File.ReadAllText(Path.Combine(dir, "source_7.pmx")))
         Assert.AreEqual("Pat Rivera", File.ReadAllText(Path.Combine(dir, "restarted.txt")))
     End Sub
 
@@ -50,7 +51,7 @@ Public Class StartTests
         Dim form1 = start_program("1105")
         CollectionAssert.AreEqual({"Bayside Sinks", "End of List"}, form1.dudPlbg.Items)
         CollectionAssert.AreEqual({"Knob & Pull Co", "End of List"}, form1.dudHardware.Items)
-        CollectionAssert.AreEqual({"Lakeside Cabinets"}, form1.cmbCustName.Items)
+        CollectionAssert.AreEqual({"Lakeside Cabinets", "Select Bath & Tile"}, form1.cmbCustName.Items)
     End Sub
 
     <Test>

@@ -86,8 +86,9 @@ Public Module Ui
     ''' The price pages linked to a customer's price book, as the P21 stand-in holds them now.
     ''' </summary>
     Public Function book_pages(ByVal customer As String) As List(Of String)
-        Dim token = New Net.WebClient().UploadString("https://zalranodist.epicordistribution.com/api/security/token/V2", "{""ClientSecret"":""YOUR_CONSUMER_KEY""}")
         Dim client As New Net.WebClient()
+        client.Headers.Add("Content-Type", "application/json")
+        Dim token = client.UploadString("https://zalranodist.epicordistribution.com/api/security/token/V2", "{""ClientSecret"":""YOUR_CONSUMER_KEY""}")
         client.Headers.Add("Authorization", "Bearer " & Newtonsoft.Json.Linq.JObject.Parse(token)("AccessToken").ToString())
         Dim xml = client.UploadString("https://zalranodist.epicordistribution.com/uiserver0/api/v2/transaction/get", "{""TransactionStates"":[{""Keys"":[{""Name"":""price_book_id"",""Value"":" & customer & "}]}]}")
         Return System.Xml.Linq.XDocument.Parse(xml).Descendants("price_page_uid").Select(Function(x) x.Value).ToList()

@@ -61,7 +61,7 @@ Module Program
             Dim type As String = "application/json"
             Dim text As String
             SyncLock mobjLock
-                text = p21(req.Path.Value, req.QueryString.Value, req.Headers.Authorization.ToString(), body, status, type)
+                text = p21(req.Path.Value, req.QueryString.Value, req.Headers.Authorization.ToString(), req.ContentType, body, status, type)
             End SyncLock
             ctx.Response.StatusCode = status
             ctx.Response.ContentType = type
@@ -70,10 +70,15 @@ Module Program
     End Function
 
     ''' <summary>
-    ''' Answers one P21 call. Every call but the token call needs a token this server issued.
+    ''' Answers one P21 call. Every call but the token call needs a token this server issued; the
+    ''' token call's body is read as JSON only when it is sent as JSON.
     ''' </summary>
-    Private Function p21(path As String, query As String, auth As String, body As String, ByRef status As Integer, ByRef type As String) As String
+    Private Function p21(path As String, query As String, auth As String, content_type As String, body As String, ByRef status As Integer, ByRef type As String) As String
         If path.Equals("/api/security/token/V2", StringComparison.OrdinalIgnoreCase) Then
+            If content_type Is Nothing OrElse Not content_type.StartsWith("application/json") Then
+                status = 415
+                Return ""
+            End If
             If JsonNode.Parse(body)?("ClientSecret")?.ToString() <> mobjData("consumer").ToString() Then
                 status = 401
                 Return "{""error"":""invalid_client""}"
@@ -106,13 +111,13 @@ Module Program
 
     ''' <summary>
     ''' Splits the raw query on '&amp;' before decoding, so an encoded %26 stays inside its value.
-    ''' Names are trimmed: the program sends "&amp; $select".
+    ''' Names are taken as sent: " $select" is an unknown option and is ignored.
     ''' </summary>
     Private Function parse_query(query As String) As Dictionary(Of String, String)
         Dim params As New Dictionary(Of String, String)
         For Each part In query.TrimStart("?"c).Split("&"c)
             Dim i = part.IndexOf("="c)
-            If i > 0 Then params(Uri.UnescapeDataString(part.Substring(0, i)).Trim()) = Uri.UnescapeDataString(part.Substring(i + 1))
+            If i > 0 Then params(Uri.UnescapeDataString(part.Substring(0, i))) = Uri.UnescapeDataString(part.Substring(i + 1))
         Next
         Return params
     End Function
