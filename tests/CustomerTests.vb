@@ -25,6 +25,17 @@ Public Class CustomerTests
         Return list.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(index).Text).ToList()
     End Function
 
+    ' Chooses a ship-to in cmbBranch as a user would, with txtID set to it.
+    Private Shared Sub change_ship_to(ByVal form1 As WindowsApplication1.Form1, ByVal id As String)
+        form1.cmbBranch.Enabled = True
+        form1.cmbBranch.Items.Add(id)
+        form1.cmbBranch.Focus()
+        pump(100)
+        form1.txtID.Text = id
+        form1.cmbBranch.SelectedIndex = 0
+        pump()
+    End Sub
+
     ' Starts the plumbing tab and picks the given tier button for each brand in turn.
     Public Shared Sub walk_plumbing(ByVal form1 As WindowsApplication1.Form1, ParamArray tiers As RadioButton())
         form1.RadCab6.PerformClick()
@@ -83,12 +94,7 @@ Public Class CustomerTests
         choose(form1, "Harbor Kitchen & Bath")
         ' The lookups built from strDataLocation then name hosts that do not resolve.
         form1.strDataLocation = "-down"
-        form1.cmbBranch.Enabled = True
-        form1.cmbBranch.Items.Add("10020")
-        form1.cmbBranch.Focus()
-        pump(100)
-        form1.cmbBranch.SelectedIndex = 0
-        pump()
+        change_ship_to(form1, "10020")
         Assert.IsTrue(Seen.Any(Function(m) m.Contains("NameResolutionFailure")))
         Assert.IsFalse(form1.IsDisposed)
     End Sub
@@ -97,13 +103,7 @@ Public Class CustomerTests
     Public Sub ChangingTheShipToReloadsAddressNameAndList()
         Dim form1 = start_program()
         choose(form1, "Harbor Kitchen & Bath")
-        form1.cmbBranch.Enabled = True
-        form1.cmbBranch.Items.Add("10020")
-        form1.cmbBranch.Focus()
-        pump(100)
-        form1.txtID.Text = "10020"
-        form1.cmbBranch.SelectedIndex = 0
-        pump()
+        change_ship_to(form1, "10020")
         Assert.AreEqual("48 Mill Rd", form1.txtAddress.Text)
         Assert.AreEqual("O'Neil Plumbing Supply", form1.cmbCustName.Text)
     End Sub
