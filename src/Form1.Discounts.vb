@@ -64,9 +64,9 @@ Partial Public Class Form1
             ' OData wraps result rows in a "value" array. If that key is missing, SelectToken
             ' returns Nothing and ToString throws NullReferenceException, which the WebException
             ' handler does not catch.
-            Dim StoreSiteMapData As String = jsonData.SelectToken("value").ToString
+            Dim sJsonArray As String = jsonData.SelectToken("value").ToString
 
-            Dim datTable As DataTable = JsonConvert.DeserializeObject(Of DataTable)(StoreSiteMapData)
+            Dim datTable As DataTable = JsonConvert.DeserializeObject(Of DataTable)(sJsonArray)
             If datTable.Rows.Count > 0 Then
                 Dim incCounter As Integer = 0
                 Do Until incCounter = datTable.Rows.Count
@@ -89,7 +89,7 @@ Partial Public Class Form1
 
             '--- Log Response
             Dim objWriterEst = My.Computer.FileSystem.OpenTextFileWriter("customer_SPPrecord_data.xml", False)
-            objWriterEst.WriteLine(StoreSiteMapData)
+            objWriterEst.WriteLine(sJsonArray)
             objWriterEst.Close()
             '------------- End Logging
             '--- Clean up the streams and the response the POST operation
@@ -134,8 +134,8 @@ Partial Public Class Form1
             Dim objReader = New StreamReader(objDataStream)
             Dim sServerResponse = objReader.ReadToEnd()
             Dim jsonData As JObject = JObject.Parse(sServerResponse)
-            Dim StoreSiteMapData As String = jsonData.SelectToken("value").ToString
-            Dim datTable As DataTable = JsonConvert.DeserializeObject(Of DataTable)(StoreSiteMapData)
+            Dim sJsonArray As String = jsonData.SelectToken("value").ToString
+            Dim datTable As DataTable = JsonConvert.DeserializeObject(Of DataTable)(sJsonArray)
             If datTable.Rows.Count > 0 Then
                 ' Only the first row's description is kept. With no match, mstrDiscGrpDesc stays
                 ' empty from the reset above.
@@ -368,8 +368,8 @@ Partial Public Class Form1
             Dim objReader = New StreamReader(objDataStream)
             Dim sServerResponse = objReader.ReadToEnd()
             Dim jsonData As JObject = JObject.Parse(sServerResponse)
-            Dim StoreSiteMapData As String = jsonData.SelectToken("value").ToString
-            Dim datTable As DataTable = JsonConvert.DeserializeObject(Of DataTable)(StoreSiteMapData)
+            Dim sJsonArray As String = jsonData.SelectToken("value").ToString
+            Dim datTable As DataTable = JsonConvert.DeserializeObject(Of DataTable)(sJsonArray)
             Dim PostResultObj As String
             If datTable.Rows.Count > 0 Then
                 ' The array grows only up to the current index and keeps earlier UIDs. If several
@@ -447,9 +447,9 @@ Partial Public Class Form1
             Dim jsonData As JObject = JObject.Parse(sServerResponse)
             ' SelectToken matches names case-sensitively, so "Value" here and "value" in the OData
             ' calls are not interchangeable.
-            Dim StoreSiteMapData As String = jsonData.SelectToken("Value").ToString
-            Dim datTable As DataTable = JsonConvert.DeserializeObject(Of DataTable)(StoreSiteMapData)
-            MsgBox(StoreSiteMapData.ToString)
+            Dim sJsonArray As String = jsonData.SelectToken("Value").ToString
+            Dim datTable As DataTable = JsonConvert.DeserializeObject(Of DataTable)(sJsonArray)
+            MsgBox(sJsonArray.ToString)
 
             If datTable.Rows.Count > 0 Then
                 MsgBox(datTable.Rows(0)(0))

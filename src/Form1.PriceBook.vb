@@ -91,11 +91,11 @@ Partial Public Class Form1
             Dim responseFromServer As String = reader.ReadToEnd
 
             ' Deserialize the JSON string into a JObject
-            Dim rrrrr As JObject = JObject.Parse(responseFromServer)
+            Dim myJObject As JObject = JObject.Parse(responseFromServer)
 
             ' OData wraps the result set in a "value" array. Turned into a DataTable, that gives
             ' one row per entity, and column 0 is the first field of each object.
-            Dim value2 As String = rrrrr.SelectToken("value").ToString
+            Dim value2 As String = myJObject.SelectToken("value").ToString
             Dim response2 = JsonConvert.DeserializeObject(Of DataTable)(value2)
 
             ' This loops while intcount <> Rows.Count, so the body runs once per row. With zero
@@ -203,9 +203,9 @@ Partial Public Class Form1
             Dim responseFromServer As String = reader.ReadToEnd
 
             ' Deserialize the JSON string into a JObject
-            Dim rrrrr As JObject = JObject.Parse(responseFromServer)
+            Dim myJObject As JObject = JObject.Parse(responseFromServer)
 
-            Dim value2 As String = rrrrr.SelectToken("value").ToString
+            Dim value2 As String = myJObject.SelectToken("value").ToString
             Dim response2 = JsonConvert.DeserializeObject(Of DataTable)(value2)
 
             ' pintCount is a class field and is not reset here. It must be 0 on entry, because the
@@ -309,9 +309,9 @@ Partial Public Class Form1
             Dim responseFromServer As String = reader.ReadToEnd
 
             ' Deserialize the JSON string into a JObject
-            Dim rrrrr As JObject = JObject.Parse(responseFromServer)
+            Dim myJObject As JObject = JObject.Parse(responseFromServer)
 
-            Dim value2 As String = rrrrr.SelectToken("value").ToString
+            Dim value2 As String = myJObject.SelectToken("value").ToString
             Dim response2 = JsonConvert.DeserializeObject(Of DataTable)(value2)
 
             Do Until Not intCount <> response2.Rows.Count
@@ -475,9 +475,9 @@ Partial Public Class Form1
             Dim responseFromServer As String = reader.ReadToEnd
 
             ' Deserialize the JSON string into a JObject
-            Dim rrrr As JObject = JObject.Parse(responseFromServer)
+            Dim myJObject As JObject = JObject.Parse(responseFromServer)
 
-            Dim value2 As String = rrrr.SelectToken("value").ToString
+            Dim value2 As String = myJObject.SelectToken("value").ToString
             Dim response2 = JsonConvert.DeserializeObject(Of DataTable)(value2)
 
             ReDim Preserve mstrSalesRepId(intcount)
@@ -608,9 +608,9 @@ Partial Public Class Form1
             Dim responseFromServer As String = reader.ReadToEnd
 
             ' Deserialize the JSON string into a JObject
-            Dim rrrrr As JObject = JObject.Parse(responseFromServer)
+            Dim myJObject As JObject = JObject.Parse(responseFromServer)
 
-            Dim value2 As String = rrrrr.SelectToken("value").ToString
+            Dim value2 As String = myJObject.SelectToken("value").ToString
             Dim response2 = JsonConvert.DeserializeObject(Of DataTable)(value2)
 
             Do Until Not intcount <> response2.Rows.Count
@@ -712,9 +712,9 @@ Partial Public Class Form1
             Dim responseFromServer As String = reader.ReadToEnd
 
             ' Deserialize the JSON string into a JObject
-            Dim rrrrr As JObject = JObject.Parse(responseFromServer)
+            Dim myJObject As JObject = JObject.Parse(responseFromServer)
 
-            Dim value2 As String = rrrrr.SelectToken("value").ToString
+            Dim value2 As String = myJObject.SelectToken("value").ToString
             Dim response2 = JsonConvert.DeserializeObject(Of DataTable)(value2)
 
             Do Until Not intcount <> response2.Rows.Count
@@ -783,7 +783,7 @@ Partial Public Class Form1
         Dim mstrPricePageUID As String
         Dim strPriceBookId As String = ""
         Dim mstrSelectedPricePageUIDResponse() As String
-        Dim strNDS704Id As String
+        Dim strRowStatus As String
         mstrActionMethoed = "POST"
 
         strCustPayload = "https://tenant" & strDataLocation & ".erp-hosting.example/odataservice/odata/view/p21_view_price_book" & _
@@ -836,17 +836,17 @@ Partial Public Class Form1
             Dim responseFromServer As String = reader.ReadToEnd
 
             ' Deserialize the JSON string into a JObject
-            Dim rrrr As JObject = JObject.Parse(responseFromServer)
+            Dim myJObject As JObject = JObject.Parse(responseFromServer)
 
-            Dim value2 As String = rrrr.SelectToken("value").ToString
+            Dim value2 As String = myJObject.SelectToken("value").ToString
             Dim response2 = JsonConvert.DeserializeObject(Of DataTable)(value2)
 
             If response2.Rows.Count > 0 Then
                 ReDim Preserve mstSelectedPricePageUIDResponse(mintSelectedSPPCount)
                 ' Column 1 is row_status_flag. The book UID is kept only when the flag is "704".
                 ' Otherwise mstrPriceBookId stays empty.
-                strNDS704Id = (response2.Rows(0)(1).ToString())
-                If strNDS704Id = "704" Then
+                strRowStatus = (response2.Rows(0)(1).ToString())
+                If strRowStatus = "704" Then
                     mstrPriceBookId = (response2.Rows(0)(0))
                 End If
             End If
@@ -950,9 +950,9 @@ Partial Public Class Form1
             Dim responseFromServer As String = reader.ReadToEnd
 
             ' Deserialize the JSON string into a JObject
-            Dim rrrr As JObject = JObject.Parse(responseFromServer)
+            Dim myJObject As JObject = JObject.Parse(responseFromServer)
 
-            Dim value2 As String = rrrr.SelectToken("value").ToString
+            Dim value2 As String = myJObject.SelectToken("value").ToString
             Dim response2 = JsonConvert.DeserializeObject(Of DataTable)(value2)
 
             ' With zero rows the array stays Nothing, as set in get_all_price_page_data.

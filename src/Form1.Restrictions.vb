@@ -417,7 +417,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintDiscountPreview.Click
+    Private Sub btnPrintDiscountPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintDiscountPreview.Click
         If ListView1.Items.Count = 0 Then
             MsgBox("Nothing to Print", MsgBoxStyle.Critical)
         Else

@@ -140,7 +140,7 @@ Partial Public Class Form1
         frmPrintList.BringToFront()
         ' The toggle keeps the three header columns from being added again on later prints; rows,
         ' though, are appended to whatever ListView2 already holds.
-        If mintBolToggle1 = True Then
+        If mbolPrintListColumns = True Then
             GoTo block
         End If
         frmPrintList.ListView2.View = View.Details
@@ -149,7 +149,7 @@ Partial Public Class Form1
         frmPrintList.ListView2.Columns.Add("Catagory", 75)
         frmPrintList.ListView2.Columns.Add("Brand", 200)
         frmPrintList.ListView2.Columns.Add("Discount", 75)
-        mintBolToggle1 = True
+        mbolPrintListColumns = True
 block:
         ' i starts at 0 by default, and each tab block resets it to 0 after its loop; only the
         ' block for the selected tab runs.

@@ -256,7 +256,7 @@ Partial Public Class Form1
             wexc.Response?.Close()
         End Try
     End Sub
-    Private Sub Button3_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         ' frmPageList is shown through its default instance, so repeated clicks reuse the same
         ' form.
         frmPageList.Show()

@@ -49,7 +49,7 @@ Partial Public Class Form1
     Public mintNAHDCount As Integer = 0
     Public mbolPlumbQuestion As Boolean = False
     Public mstrSpecialNet As String = ""
-    Public mintBolToggle1 As Boolean = False
+    Public mbolPrintListColumns As Boolean = False
     Public mintBolToggle1Print As Boolean = False
     Public strDataLocation As String = ""
     Public mstrTransactionURL As String = "https://zalranodist" & strDataLocation & ".epicordistribution.com/uiserver0/api/v2/transaction"

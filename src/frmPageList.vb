@@ -205,8 +205,8 @@ Public Class frmPageList
             Dim WebResponse As String = CType(response, HttpWebResponse).StatusDescription
             newStream = response.GetResponseStream
             Dim sr As StreamReader = New StreamReader(newStream)
-            Dim htmlcode As String = sr.ReadToEnd
-            Dim sRs As JObject = JObject.Parse(htmlcode)
+            Dim responseFromServer As String = sr.ReadToEnd
+            Dim sRs As JObject = JObject.Parse(responseFromServer)
             Dim sJsonArray As String = CStr(sRs.SelectToken("value").ToString)
             Dim dtTable As DataTable
 
@@ -295,8 +295,8 @@ Public Class frmPageList
             Dim WebResponse As String = CType(response, HttpWebResponse).StatusDescription
             newStream = response.GetResponseStream
             Dim sr As StreamReader = New StreamReader(newStream)
-            Dim htmlcode As String = sr.ReadToEnd
-            Dim sRs As JObject = JObject.Parse(htmlcode)
+            Dim responseFromServer As String = sr.ReadToEnd
+            Dim sRs As JObject = JObject.Parse(responseFromServer)
             Dim sJsonArray As String = CStr(sRs.SelectToken("value").ToString)
             Dim dtTable As DataTable
             dtTable = JsonConvert.DeserializeObject(Of DataTable)(sJsonArray)
@@ -378,8 +378,8 @@ Public Class frmPageList
             Dim WebResponse As String = CType(response, HttpWebResponse).StatusDescription
             newStream = response.GetResponseStream
             Dim sr As StreamReader = New StreamReader(newStream)
-            Dim htmlcode As String = sr.ReadToEnd
-            Dim sRs As JObject = JObject.Parse(htmlcode)
+            Dim responseFromServer As String = sr.ReadToEnd
+            Dim sRs As JObject = JObject.Parse(responseFromServer)
             Dim sJsonArray As String = CStr(sRs.SelectToken("value").ToString)
             Dim dtTable As DataTable
 
@@ -441,9 +441,9 @@ Public Class frmPageList
             Dim WebResponse As String = CType(response, System.Net.HttpWebResponse).StatusDescription
             newStream = response.GetResponseStream
             Dim sr As IO.StreamReader = New IO.StreamReader(newStream)
-            Dim htmlcode As String = sr.ReadToEnd
+            Dim responseFromServer As String = sr.ReadToEnd
             'Lets Parse HTMLCODE
-            Dim sRs As JObject = JObject.Parse(htmlcode)
+            Dim sRs As JObject = JObject.Parse(responseFromServer)
             Dim sJsonArray As String = CStr(sRs.SelectToken("value").ToString)
             Dim dtTable As DataTable
             'Lets Load String to DataTable
@@ -569,9 +569,9 @@ Public Class frmPageList
             Dim WebResponse As String = CType(response, System.Net.HttpWebResponse).StatusDescription
             newStream = response.GetResponseStream
             Dim sr As IO.StreamReader = New IO.StreamReader(newStream)
-            Dim htmlcode As String = sr.ReadToEnd
+            Dim responseFromServer As String = sr.ReadToEnd
             'Lets Parse HTMLCODE
-            Dim sRs As JObject = JObject.Parse(htmlcode)
+            Dim sRs As JObject = JObject.Parse(responseFromServer)
             Dim sJsonArray As String = CStr(sRs.SelectToken("value").ToString)
             Dim dtTable As DataTable
             'Lets Load String to DataTable
@@ -634,9 +634,9 @@ Public Class frmPageList
                 Dim WebResponse As String = CType(response, System.Net.HttpWebResponse).StatusDescription
                 newStream = response.GetResponseStream
                 Dim sr As IO.StreamReader = New IO.StreamReader(newStream)
-                Dim htmlcode As String = sr.ReadToEnd
+                Dim responseFromServer As String = sr.ReadToEnd
                 'Lets Parse HTMLCODE
-                Dim sRs As JObject = JObject.Parse(htmlcode)
+                Dim sRs As JObject = JObject.Parse(responseFromServer)
                 Dim sJsonArray As String = CStr(sRs.SelectToken("value").ToString)
                 Dim dtTable As DataTable
                 'Lets Load String to DataTable

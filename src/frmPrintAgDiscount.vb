@@ -481,9 +481,9 @@ Public Class frmPrintAgDiscount
                 Case HttpStatusCode.InternalServerError ' 500
                     frmAuth.txt500Errors.Text = ""
                     Dim wstr5001 As WebResponse = ex.Response
-                    Dim reader61 As StreamReader = New StreamReader(ex.Response.GetResponseStream())
-                    Dim str14 As String = reader61.ReadToEnd()
-                    frmAuth.txt500Errors.Text = str14.ToString
+                    Dim reader As StreamReader = New StreamReader(ex.Response.GetResponseStream())
+                    Dim error500 As String = reader.ReadToEnd()
+                    frmAuth.txt500Errors.Text = error500.ToString
             End Select
             ex.Response?.Close()
         End Try

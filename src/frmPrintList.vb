@@ -39,7 +39,7 @@ Public Class frmPrintList
     End Sub
 
     Private Sub frmPrintList_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
-        Form1.mintBolToggle1 = False
+        Form1.mbolPrintListColumns = False
     End Sub
 
     Private Sub PrintPageHandler(ByVal sender As Object, ByVal args As System.Drawing.Printing.PrintPageEventArgs)
@@ -266,6 +266,6 @@ Public Class frmPrintList
     End Sub
 
     Private Sub frmPrintList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Form1.mintBolToggle1 = False
+        Form1.mbolPrintListColumns = False
     End Sub
 End Class
