@@ -602,7 +602,6 @@ Partial Public Class Form1
             'create response object using the request object
             Dim oResponse As System.Net.WebResponse = oRequest.GetResponse()
             'read in the stream to the output
-            Dim strStat As String = CType(oResponse, HttpWebResponse).StatusDescription
             'now create the stream reader to read in output
             requestStream = oResponse.GetResponseStream()
             Dim reader As StreamReader = New StreamReader(requestStream)
@@ -694,7 +693,6 @@ Partial Public Class Form1
             'create response object using the request object
             Dim oResponse As System.Net.WebResponse = oRequest.GetResponse()
             'read in the stream to the output
-            Dim strStat As String = CType(oResponse, HttpWebResponse).StatusDescription
             'now create the stream reader to read in output
             requestStream = oResponse.GetResponseStream()
             Dim reader As StreamReader = New StreamReader(requestStream)
@@ -772,7 +770,6 @@ Partial Public Class Form1
             'create response object using the request object
             Dim oResponse As System.Net.WebResponse = oRequest.GetResponse()
             'read in the stream to the output
-            Dim strStat As String = CType(oResponse, HttpWebResponse).StatusDescription
             'now create the stream reader to read in output
             requestStream = oResponse.GetResponseStream()
             Dim reader As StreamReader = New StreamReader(requestStream)

@@ -31,7 +31,6 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub get_sales_rep_data()
         assign_mulitiplier_json()
-        Dim strPostResult As String = ""
         Dim strPostPayload As String = ""
         Dim strPostURL As String
         mstrActionMethoed = "POST"
@@ -56,7 +55,6 @@ Partial Public Class Form1
         objDataStream.Close()
         Dim objResp As WebResponse = Nothing
             objResp = objRequest.GetResponse()
-            Dim statusDescription = DirectCast(objResp, HttpWebResponse).StatusDescription
             objDataStream = objResp.GetResponseStream
             Dim objReader = New StreamReader(objDataStream)
             Dim sServerResponse = objReader.ReadToEnd()
@@ -106,7 +104,6 @@ Partial Public Class Form1
     End Sub
     Public Sub get_discount_group()
         mstrDiscGrpDesc = ""
-        Dim strPostResult As String = ""
         Dim strPostPayload As String = ""
         Dim strPostURL As String
         mstrActionMethoed = "POST"
@@ -129,7 +126,6 @@ Partial Public Class Form1
         objDataStream.Close()
         Dim objResp As WebResponse = Nothing
             objResp = objRequest.GetResponse()
-            Dim statusDescription = DirectCast(objResp, HttpWebResponse).StatusDescription
             objDataStream = objResp.GetResponseStream
             Dim objReader = New StreamReader(objDataStream)
             Dim sServerResponse = objReader.ReadToEnd()
@@ -261,7 +257,6 @@ Partial Public Class Form1
     End Sub
     Private Sub get_customer_discount_data()
         assign_json()
-        Dim strPostResult As String = ""
         Dim strPostPayload As String = ""
         Dim strPostURL As String
         mstrActionMethoed = "POST"
@@ -284,7 +279,6 @@ Partial Public Class Form1
         objDataStream.Close()
         Dim objResp As WebResponse = Nothing
             objResp = objRequest.GetResponse()
-            Dim statusDescription = DirectCast(objResp, HttpWebResponse).StatusDescription
             objDataStream = objResp.GetResponseStream
             Dim objReader = New StreamReader(objDataStream)
             Dim sServerResponse = objReader.ReadToEnd()
@@ -319,15 +313,8 @@ Partial Public Class Form1
     End Sub
     Public Sub Main()
         get_all_price_page_data()
-        Dim intLineCount As Integer
-        Dim intCount As Integer
 
-        Dim strClassSeq(), initStrLine(), strCustSeq() As String
-        Dim intSplCount, intProgCount, intAnalCount As Integer
-        Dim itmDataLine As ListViewItem
-        Dim strLine(4) As String
         progItems.Value = 0
-        Dim intpercTMIncrease As Integer = 0
 
 
         Label4.Text = "Line Count: " & ListView1.Items.Count
@@ -340,7 +327,6 @@ Partial Public Class Form1
 
     Private Sub get_PPUID_data()
 
-        Dim strPostResult As String = ""
         Dim strPostPayload As String = ""
         Dim strPostURL As String
         mstrActionMethoed = "POST"
@@ -363,7 +349,6 @@ Partial Public Class Form1
         objDataStream.Close()
         Dim objResp As WebResponse = Nothing
             objResp = objRequest.GetResponse()
-            Dim statusDescription = DirectCast(objResp, HttpWebResponse).StatusDescription
             objDataStream = objResp.GetResponseStream
             Dim objReader = New StreamReader(objDataStream)
             Dim sServerResponse = objReader.ReadToEnd()
@@ -411,7 +396,6 @@ Partial Public Class Form1
     End Sub
     Private Sub get_customer_discountsV2()
 
-        Dim strPostResult As String = ""
         Dim strPostPayload As String = ""
         Dim strPostURL As String
         mstrActionMethoed = "POST"
@@ -440,7 +424,6 @@ Partial Public Class Form1
         objDataStream.Close()
 
             objResponse = CType(objHTTP.GetResponse, HttpWebResponse)
-            Dim statusDescription = objResponse.StatusDescription
             objDataStream = objResponse.GetResponseStream
             Dim objReader = New StreamReader(objDataStream)
             Dim sServerResponse = objReader.ReadToEnd()
@@ -449,7 +432,7 @@ Partial Public Class Form1
             ' calls are not interchangeable.
             Dim sJsonArray As String = jsonData.SelectToken("Value").ToString
             Dim datTable As DataTable = JsonConvert.DeserializeObject(Of DataTable)(sJsonArray)
-            MsgBox(sJsonArray.ToString)
+            MsgBox(sJsonArray)
 
             If datTable.Rows.Count > 0 Then
                 MsgBox(datTable.Rows(0)(0))
@@ -485,7 +468,6 @@ Partial Public Class Form1
         ' This call builds mstrSSPUpdate, which must exist before the payload is taken below.
         SSPSelectedJson()
 
-        Dim strPostResult As String = ""
         Dim strPostPayload As String = ""
         Dim strPostURL As String
         mstrActionMethoed = "POST"
@@ -505,7 +487,6 @@ Partial Public Class Form1
         objDataStream.Close()
         Dim objResp As WebResponse = Nothing
             objResp = objRequest.GetResponse()
-            Dim statusDescription = DirectCast(objResp, HttpWebResponse).StatusDescription
             objDataStream = objResp.GetResponseStream
             Dim objReader = New StreamReader(objDataStream)
             Dim sServerResponse = objReader.ReadToEnd()
@@ -594,7 +575,6 @@ Partial Public Class Form1
     Private Sub prepare_delete_json()
         Dim strStatus As String = ""
         Dim strSSPSelectedJson As String = ""
-        Dim strDeletePayload As String = ""
 
         ' Adds one Delete row per selected item. SubItems(0) of each list row holds the
         ' price_page_uid.
@@ -616,7 +596,6 @@ Partial Public Class Form1
     Private Sub SSP_delete_selected_rows()
         prepare_delete_json()
 
-        Dim strPostResult As String = ""
         Dim strPostPayload As String = ""
         Dim strPostURL As String
         mstrActionMethoed = "POST"
@@ -636,7 +615,6 @@ Partial Public Class Form1
         objDataStream.Close()
         Dim objResp As WebResponse = Nothing
             objResp = objRequest.GetResponse()
-            Dim statusDescription = DirectCast(objResp, HttpWebResponse).StatusDescription
             objDataStream = objResp.GetResponseStream
             Dim objReader = New StreamReader(objDataStream)
             Dim sServerResponse = objReader.ReadToEnd()

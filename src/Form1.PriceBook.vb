@@ -79,7 +79,6 @@ Partial Public Class Form1
             ' below.
             Dim response As WebResponse = request.GetResponse()
 
-            Dim strRespDesc = (CType(response, HttpWebResponse).StatusDescription)
 
             ' Get the stream containing content returned by the server.
             dataStream = response.GetResponseStream()
@@ -191,7 +190,6 @@ Partial Public Class Form1
 
             Dim response As WebResponse = request.GetResponse()
 
-            Dim strRespDesc = (CType(response, HttpWebResponse).StatusDescription)
 
             ' Get the stream containing content returned by the server.
             dataStream = response.GetResponseStream()
@@ -297,7 +295,6 @@ Partial Public Class Form1
 
             Dim response As WebResponse = request.GetResponse()
 
-            Dim strRespDesc = (CType(response, HttpWebResponse).StatusDescription)
 
             ' Get the stream containing content returned by the server.
             dataStream = response.GetResponseStream()
@@ -375,14 +372,11 @@ Partial Public Class Form1
     Private Sub get_cust_and_shipto()
         Dim intcount As Integer = 0
         Dim strCustPayload As String = ""
-        Dim mstrCustomerNo As String
-        Dim mstrCustomerName() As String
         Dim mstrSalesRepId() As String
 
         mstrActionMethoed = "POST"
 
 
-        Dim strDiscProcess As String = ""
 
         ' Encode these characters before the name goes into the OData filter URL. A quote is
         ' doubled first, because OData escapes a quote inside a string literal as two quotes, and
@@ -395,7 +389,6 @@ Partial Public Class Form1
         cmbCustName.Text = cmbCustName.Text.Replace("&", "%26")
         cmbCustName.Text = cmbCustName.Text.Replace("#", "%23")
 
-        Dim iiii As Integer = 0
 
 
         ' The check runs on the already encoded text. A name containing SELECT is looked up by
@@ -463,7 +456,6 @@ Partial Public Class Form1
 
             Dim response As WebResponse = request.GetResponse()
 
-            Dim strRespDesc = (CType(response, HttpWebResponse).StatusDescription)
 
             ' Get the stream containing content returned by the server.
             dataStream = response.GetResponseStream()
@@ -596,7 +588,6 @@ Partial Public Class Form1
 
             Dim response As WebResponse = request.GetResponse()
 
-            Dim strRespDesc = (CType(response, HttpWebResponse).StatusDescription)
 
             ' Get the stream containing content returned by the server.
             dataStream = response.GetResponseStream()
@@ -700,7 +691,6 @@ Partial Public Class Form1
 
             Dim response As WebResponse = request.GetResponse()
 
-            Dim strRespDesc = (CType(response, HttpWebResponse).StatusDescription)
 
             ' Get the stream containing content returned by the server.
             dataStream = response.GetResponseStream()
@@ -778,11 +768,7 @@ Partial Public Class Form1
         ' skips the list instead of showing the previous book's pages.
         mstrPricePageUIDs = Nothing
         mstrPriceBookId = ""
-        Dim strShipToId As String = ""
         Dim strCustPayload As String = ""
-        Dim mstrPricePageUID As String
-        Dim strPriceBookId As String = ""
-        Dim mstrSelectedPricePageUIDResponse() As String
         Dim strRowStatus As String
         mstrActionMethoed = "POST"
 
@@ -824,7 +810,6 @@ Partial Public Class Form1
 
             Dim response As WebResponse = request.GetResponse()
 
-            Dim strRespDesc = (CType(response, HttpWebResponse).StatusDescription)
 
             ' Get the stream containing content returned by the server.
             dataStream = response.GetResponseStream()
@@ -892,10 +877,7 @@ Partial Public Class Form1
     Private Sub get_all_page_UIDs()
 
         Dim intcount As Integer
-        Dim strShipToId As String = ""
         Dim strCustPayload As String = ""
-        Dim mstrPricePageUID As String
-        Dim strPriceBookId As String = ""
 
 
         mstrActionMethoed = "POST"
@@ -938,7 +920,6 @@ Partial Public Class Form1
 
             Dim response As WebResponse = request.GetResponse()
 
-            Dim strRespDesc = (CType(response, HttpWebResponse).StatusDescription)
 
             ' Get the stream containing content returned by the server.
             dataStream = response.GetResponseStream()
@@ -1007,7 +988,6 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub get_supporting_data()
         Dim intcount As Integer = 0
-        Dim mstrDefaultSPP As String
 
         'clear listview
 

@@ -5,7 +5,6 @@ Imports System.Net.Mail
 Imports System.IO
 Imports System.Windows.Forms.ListViewItem
 Imports Newtonsoft.Json.Linq
-Imports System.Net.Http
 Imports Newtonsoft.Json
 Imports System.Text.RegularExpressions
 
@@ -41,7 +40,6 @@ Partial Public Class Form1
 
     Private Sub export_Matrix_sheet()
         Dim x As Integer = 0
-        Dim y As Integer = 0
 
         Dim strPercent1 As Double = 0
         Dim strPercent2 As Double = 0
@@ -298,7 +296,6 @@ Partial Public Class Form1
     End Sub
 
     Private Sub btnRestrict_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRestrict.Click
-        Dim testvar As String = ""
 
         If txtID.Text = "" Then
             MsgBox("Please choose a customer.", MsgBoxStyle.Critical, "Missing Information")

@@ -16,9 +16,9 @@ Partial Public Class Form1
         If dudHardware.Text <> "End of List" Then
             MsgBox("Please make changes once all rows have been completed.", MsgBoxStyle.Exclamation)
         Else
-            Dim selectedRowIndex As String
-            selectedRowIndex = dgvHardware.CurrentRow.Index.ToString
-            frmEdit.Text = dgvHardware.Rows(CInt(selectedRowIndex)).Cells("HDWBrand").Value & "     " & dgvHardware.Rows(CInt(selectedRowIndex)).Cells("HDWPercentage").Value
+            Dim selectedRowIndex As Integer
+            selectedRowIndex = dgvHardware.CurrentRow.Index
+            frmEdit.Text = dgvHardware.Rows(selectedRowIndex).Cells("HDWBrand").Value & "     " & dgvHardware.Rows(selectedRowIndex).Cells("HDWPercentage").Value
             frmEdit.Show()
             Dim intCount As Integer
             intCount = 0
@@ -28,7 +28,7 @@ Partial Public Class Form1
             ' least mintTotalCount entries. If no brand matches, frmEdit is still shown with the
             ' options left from the previous edit.
             Do Until intCount = mintTotalCount
-                If dgvHardware.Rows(CInt(selectedRowIndex)).Cells("HDWBrand").Value = strCablist(intCount2) Then
+                If dgvHardware.Rows(selectedRowIndex).Cells("HDWBrand").Value = strCablist(intCount2) Then
                     ' An empty percentage hides its radio button, so frmEdit shows only the
                     ' options this brand offers.
                     If strPer1(intCount2) = "" Then
@@ -530,9 +530,7 @@ block:
         If dgvPlumbing.Rows.Count < mintPlumbingTotalCount Or dgvCab.Rows.Count < mintCabinetryTotalCount _
             Or dgvCounter.Rows.Count < mintCounterTotalCount Or dgvHardware.Rows.Count < mintHardwareTotalCount Then
             intResponse = MsgBox("This will submit your selections for changes are you sure?", MsgBoxStyle.YesNoCancel, "Submit Changes")
-            ' MsgBox returns a MsgBoxResult, and comparing it with DialogResult works because both
-            ' use the same numbers: Yes is 6, No is 7 and Cancel is 2.
-            If intResponse = DialogResult.No Or intResponse = DialogResult.Cancel Then
+            If intResponse = MsgBoxResult.No Or intResponse = MsgBoxResult.Cancel Then
                 FileClose(1)
                 Exit Sub
             End If

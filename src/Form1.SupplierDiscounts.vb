@@ -46,12 +46,9 @@ Partial Public Class Form1
         Dim myHttpWebResponse As System.Net.HttpWebResponse
         Dim newStream As System.IO.Stream
         Dim myStreamReader As System.IO.StreamReader
-        Dim dt As DataTable
         Dim strCon As String = ""
         Dim strJSON As String
         Dim intCount As Integer = 0
-        Dim strName As String()
-        Dim strID As String()
         Dim strF As String
         Dim strE As String = ""
         Dim responseObject As String
@@ -123,8 +120,6 @@ Partial Public Class Form1
                     strF = mstrCol(1)
                     Dim parts() As String = strF.Split(delimiters)
 
-                    Dim part1 As String = parts(0)
-                    Dim part2 As String = If(parts.Length > 1, parts(1), "")
                     mstrCol(2) = parts(0)
                     Call get_discount_group()
                     mstrCol(2) = mstrDiscGrpDesc
@@ -171,7 +166,7 @@ Partial Public Class Form1
                 Case System.Net.HttpStatusCode.InternalServerError
                     frmAuth.txt500Errors.Text = ""
                     Dim strEC4 As String = New StreamReader(wexc.Response.GetResponseStream()).ReadToEnd()
-                    frmAuth.txt500Errors.Text = strEC4.ToString
+                    frmAuth.txt500Errors.Text = strEC4
             End Select
             wexc.Response?.Close()
         End Try
@@ -179,7 +174,6 @@ Partial Public Class Form1
     End Sub
     Private Sub get_price_family_desc()
 
-        Dim dt As DataTable
         Dim strCon As String = ""
         Dim strJSON As String
 
@@ -187,8 +181,6 @@ Partial Public Class Form1
         Dim myHttpWebResponse As System.Net.HttpWebResponse
         Dim newStream As System.IO.Stream
         Dim myStreamReader As System.IO.StreamReader
-        Dim strName As String()
-        Dim strID As String()
         Dim strE As String = ""
         Dim responseObject As String
         Dim objectText As String
@@ -251,7 +243,7 @@ Partial Public Class Form1
                 Case System.Net.HttpStatusCode.InternalServerError
                     frmAuth.txt500Errors.Text = ""
                     Dim strEC3 As String = New StreamReader(wexc.Response.GetResponseStream()).ReadToEnd()
-                    frmAuth.txt500Errors.Text = strEC3.ToString
+                    frmAuth.txt500Errors.Text = strEC3
             End Select
             wexc.Response?.Close()
         End Try
@@ -277,12 +269,8 @@ Partial Public Class Form1
         Dim myJObject As JObject
 
         For Each strC In mstrCustShipTo
-            Dim strName As String = ""
-            Dim strID As String = ""
-            Dim strF As String = ""
             Dim strE As String = ""
             mstrActionMethoed = "POST"
-            Dim strG As String = ""
 
             ' Each lookup uses mstrCustShipTo(intCount). intCount must advance once per pass,
             ' whether or not the request failed, so it stays aligned with strC.
@@ -333,7 +321,7 @@ Partial Public Class Form1
                     Case System.Net.HttpStatusCode.InternalServerError
                         frmAuth.txt500Errors.Text = ""
                         Dim strEC2 As String = New StreamReader(wexc.Response.GetResponseStream()).ReadToEnd()
-                        frmAuth.txt500Errors.Text = strEC2.ToString
+                        frmAuth.txt500Errors.Text = strEC2
                 End Select
                 wexc.Response?.Close()
             End Try
@@ -341,23 +329,18 @@ Partial Public Class Form1
         Next
     End Sub
     Private Sub get_UDT_PMT_data()
-        Dim strJSON As String
         Dim strCon As String = ""
         Dim intCount As Integer = 0
         Dim myHTTPWebrequest As System.Net.HttpWebRequest
         Dim myHttpWebResponse As System.Net.HttpWebResponse
         Dim newStream As System.IO.Stream
         Dim myStreamReader As System.IO.StreamReader
-        Dim strTypeLocal() As String
         Dim strE As String = ""
         Dim responseObject As String
         Dim objectText As String
         Dim myJObject As JObject
-        Dim strCon2()
-        Dim strCon3()
 
         mstrActionMethoed = "POST"
-        Dim strG As String = ""
 
         ' The whole supplier discount table is requested with no filter, so every row is loaded.
         strCon = "https://exampledist" & strDataLocation & ".p21cloud.example/odataservice/odata/table/udt_price_matrix_tool_supplier_discounts"
@@ -512,7 +495,7 @@ Partial Public Class Form1
                 Case System.Net.HttpStatusCode.InternalServerError
                     frmAuth.txt500Errors.Text = ""
                     Dim strEC1 As String = New StreamReader(wexc.Response.GetResponseStream()).ReadToEnd()
-                    frmAuth.txt500Errors.Text = strEC1.ToString
+                    frmAuth.txt500Errors.Text = strEC1
             End Select
             wexc.Response?.Close()
             ' The row counter is reset only when a request fails.

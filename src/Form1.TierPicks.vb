@@ -15,7 +15,6 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub load_extract_discount_records()
         Dim i As Integer = 0
-        Dim strForm4Code As String = ""
         ' File number 1 must not already be open, or FileOpen raises an error.
         FileOpen(1, "source_5.pmx", OpenMode.Input)
         Do While Not EOF(1)
@@ -53,7 +52,6 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub Populate_Rows()
         Dim intSPS As Integer = 0
-        Dim intCab As Integer = 0
         Dim strPercentage As String
         ' The checked button sets the tier text and the one-letter suffix used in the price pages:
         ' radCab1 to RadCab5 give A to E and RadCab7 gives F. If none is checked, strPercentage

@@ -183,7 +183,6 @@ errors As System.Net.Security.SslPolicyErrors) _
     Private Sub Check_Update()
         My.Computer.Network.DownloadFile("https://updates.example/matrix/version.txt", "version.txt", "", "", True, 10, True)
         FileOpen(1, "version.txt", OpenMode.Input)
-        Dim strCount As Integer = 0
         Dim x As Object
         Do While Not EOF(1)
             Input(1, x)
@@ -201,7 +200,6 @@ errors As System.Net.Security.SslPolicyErrors) _
     Private Sub Form1_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         'new version of pricing program as of 1/31/2011
         ListView1.Sorting = SortOrder.Ascending
-        Dim strCount As Integer = 0
         Dim bolFound As Boolean = False
         If lblTMName.Text = "" Then
             MsgBox("An update has ccurred, please re-enter your personal information.", vbCritical, "Update Restart")
@@ -246,9 +244,8 @@ errors As System.Net.Security.SslPolicyErrors) _
                 IO.File.Delete("C:\Zalrano Matrix\skipped.txt")
             End If
             RadCab6.Text = "Start"
-            cmbCustName.Focus().Equals(1)
+            cmbCustName.Focus()
             SplashScreen1.StartPosition = FormStartPosition.CenterScreen
-            Dim intMonth As Integer = 0
             Load_Percentages()
             tbStrip.SelectedTab = TabPage1
             startup_percentages()
@@ -307,8 +304,6 @@ errors As System.Net.Security.SslPolicyErrors) _
         SplashScreen1.ApplicationTitle.Update()
         SplashScreen1.Version.Update()
         get_UDT_PMT_data()
-        Dim value As Integer
-        Dim txt As String = ""
         FileClose(1)
     End Sub
 
@@ -383,7 +378,6 @@ errors As System.Net.Security.SslPolicyErrors) _
         SplashScreen1.Version.Text = "Copyright 2016 Zalrano Distributing Co."
         SplashScreen1.ApplicationTitle.Update()
         SplashScreen1.Version.Update()
-        Dim dteStart As String = ""
         Dim lngCount As Integer = 0
         FileOpen(1, "source_3.pmx", OpenMode.Input)
         Do While Not EOF(1)

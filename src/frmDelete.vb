@@ -25,9 +25,8 @@ Public Class frmDelete
             Exit Sub
         End If
 
-        Dim Q As String = CInt(MsgBox("This will submit your selections for changes are you sure?", MsgBoxStyle.YesNoCancel, "Submit Changes"))
-        ' MsgBox returns 7 for No and 2 for Cancel, so only Yes goes on to the upload.
-        If Q = 7 Or Q = 2 Then
+        Dim Q As MsgBoxResult = MsgBox("This will submit your selections for changes are you sure?", MsgBoxStyle.YesNoCancel, "Submit Changes")
+        If Q = MsgBoxResult.No Or Q = MsgBoxResult.Cancel Then
             FileClose(1)
             Exit Sub
         Else

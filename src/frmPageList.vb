@@ -95,8 +95,6 @@ Public Class frmPageList
     End Sub
     Private Sub call_GetCustomer()
 
-        Dim strPayload As String = ""
-        Dim pos As Integer = 0
         Dim x As Integer = 0
         Dim arrRow() As String
         Dim itmX As ListViewItem
@@ -142,9 +140,7 @@ Public Class frmPageList
                 itmX = New ListViewItem(arrRow)
                 lstVuProducts.Items.Add(itmX)
                 lstVuProducts.Refresh()
-                ' The 1 is added numerically to the string from x.ToString under late binding, so
-                ' x = 0 shows "Line: 1 of N".
-                LblProgress.Text = "Line: " + CStr((x.ToString) + 1) + " of " + mstrCustIDList.Count.ToString
+                LblProgress.Text = "Line: " + (x + 1).ToString + " of " + mstrCustIDList.Count.ToString
                 ' Maximum is set before Value, since a Value above Maximum throws. Value reaches
                 ' Count - 1 at most.
                 progDiscounts.Maximum = mstrCustIDList.Count
@@ -176,7 +172,6 @@ Public Class frmPageList
         ' Reset first, so a failed query leaves get_supporting_data with Nothing instead of the
         ' previous customer's page list.
         mstrPricePageUIDs = Nothing
-        Dim resp As String = ""
         Dim url As String = ""
         Dim page As String = ""
         mstrActionMethoed = "POST"
@@ -207,7 +202,7 @@ Public Class frmPageList
             Dim sr As StreamReader = New StreamReader(newStream)
             Dim responseFromServer As String = sr.ReadToEnd
             Dim sRs As JObject = JObject.Parse(responseFromServer)
-            Dim sJsonArray As String = CStr(sRs.SelectToken("value").ToString)
+            Dim sJsonArray As String = sRs.SelectToken("value").ToString
             Dim dtTable As DataTable
 
             dtTable = JsonConvert.DeserializeObject(Of DataTable)(sJsonArray)
@@ -297,7 +292,7 @@ Public Class frmPageList
             Dim sr As StreamReader = New StreamReader(newStream)
             Dim responseFromServer As String = sr.ReadToEnd
             Dim sRs As JObject = JObject.Parse(responseFromServer)
-            Dim sJsonArray As String = CStr(sRs.SelectToken("value").ToString)
+            Dim sJsonArray As String = sRs.SelectToken("value").ToString
             Dim dtTable As DataTable
             dtTable = JsonConvert.DeserializeObject(Of DataTable)(sJsonArray)
 
@@ -346,10 +341,8 @@ Public Class frmPageList
     Private Sub get_pricebook_uid()
 
 
-        Dim resp As String = ""
         Dim url As String = ""
         Dim page As String = ""
-        Dim arrRow() As String
         mstrActionMethoed = "POST"
         mstrPriceBookId = ""
 
@@ -380,7 +373,7 @@ Public Class frmPageList
             Dim sr As StreamReader = New StreamReader(newStream)
             Dim responseFromServer As String = sr.ReadToEnd
             Dim sRs As JObject = JObject.Parse(responseFromServer)
-            Dim sJsonArray As String = CStr(sRs.SelectToken("value").ToString)
+            Dim sJsonArray As String = sRs.SelectToken("value").ToString
             Dim dtTable As DataTable
 
             dtTable = JsonConvert.DeserializeObject(Of DataTable)(sJsonArray)
@@ -438,13 +431,12 @@ Public Class frmPageList
         Dim newStream As System.IO.Stream = httpWReq.GetRequestStream()
         newStream.Close()
             Dim response As System.Net.WebResponse = httpWReq.GetResponse
-            Dim WebResponse As String = CType(response, System.Net.HttpWebResponse).StatusDescription
             newStream = response.GetResponseStream
             Dim sr As IO.StreamReader = New IO.StreamReader(newStream)
             Dim responseFromServer As String = sr.ReadToEnd
             'Lets Parse HTMLCODE
             Dim sRs As JObject = JObject.Parse(responseFromServer)
-            Dim sJsonArray As String = CStr(sRs.SelectToken("value").ToString)
+            Dim sJsonArray As String = sRs.SelectToken("value").ToString
             Dim dtTable As DataTable
             'Lets Load String to DataTable
             dtTable = JsonConvert.DeserializeObject(Of DataTable)(sJsonArray)
@@ -543,7 +535,6 @@ Public Class frmPageList
         Me.Show()
         Me.Refresh()
         Dim strPayload As String = ""
-        Dim pos As Integer = 0
 
 
         ' Single quotes in the rep ID are doubled to keep the OData string literal intact, e.g.
@@ -566,13 +557,12 @@ Public Class frmPageList
         Dim newStream As System.IO.Stream = httpWReq.GetRequestStream()
         newStream.Close()
             Dim response As System.Net.WebResponse = httpWReq.GetResponse
-            Dim WebResponse As String = CType(response, System.Net.HttpWebResponse).StatusDescription
             newStream = response.GetResponseStream
             Dim sr As IO.StreamReader = New IO.StreamReader(newStream)
             Dim responseFromServer As String = sr.ReadToEnd
             'Lets Parse HTMLCODE
             Dim sRs As JObject = JObject.Parse(responseFromServer)
-            Dim sJsonArray As String = CStr(sRs.SelectToken("value").ToString)
+            Dim sJsonArray As String = sRs.SelectToken("value").ToString
             Dim dtTable As DataTable
             'Lets Load String to DataTable
             dtTable = JsonConvert.DeserializeObject(Of DataTable)(sJsonArray)
@@ -624,20 +614,18 @@ Public Class frmPageList
             Dim httpWReq As System.Net.WebRequest = System.Net.WebRequest.Create(strPayload)
             httpWReq.Timeout = 3600000
             httpWReq.Headers.Add("Authorization", "Bearer " + Form1.mstrToken)
-            Dim tok As String = Form1.mstrToken
             httpWReq.Method = "POST"
             httpWReq.ContentType = "application/json"
             Try
             Dim newStream As System.IO.Stream = httpWReq.GetRequestStream()
             newStream.Close()
                 Dim response As System.Net.WebResponse = httpWReq.GetResponse
-                Dim WebResponse As String = CType(response, System.Net.HttpWebResponse).StatusDescription
                 newStream = response.GetResponseStream
                 Dim sr As IO.StreamReader = New IO.StreamReader(newStream)
                 Dim responseFromServer As String = sr.ReadToEnd
                 'Lets Parse HTMLCODE
                 Dim sRs As JObject = JObject.Parse(responseFromServer)
-                Dim sJsonArray As String = CStr(sRs.SelectToken("value").ToString)
+                Dim sJsonArray As String = sRs.SelectToken("value").ToString
                 Dim dtTable As DataTable
                 'Lets Load String to DataTable
                 dtTable = JsonConvert.DeserializeObject(Of DataTable)(sJsonArray)

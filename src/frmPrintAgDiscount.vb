@@ -70,7 +70,7 @@ Public Class frmPrintAgDiscount
         End If
         rectPaper = Nothing
         ''Instanciate a new 'rect' object to hold image information 
-        Dim rect As New System.Drawing.Rectangle(20, 20, Convert.ToInt32(iWidth), Convert.ToInt32(iHeight))
+        Dim rect As New System.Drawing.Rectangle(20, 20, iWidth, iHeight)
         ' The logo is drawn at (20, 20), scaled to the picture box's on-screen size.
         ' Form1.PictureBox1.Image must be set, because DrawImage throws on a null image.
         e.Graphics.DrawImage(Form1.PictureBox1.Image, rect) ''with rect, the image 'fits' into the defined rectangle 'rect' 
@@ -107,7 +107,6 @@ Public Class frmPrintAgDiscount
         ' The dialog's screen DPI scales the paddings. At 96 DPI iHItemPad is 4, and at 120 DPI it
         ' is 5. iVItemPad adds 10 scaled units to the font height.
         Dim iHDui As Integer = CInt(g.DpiX)
-        Dim iVDui As Integer = CInt(g.DpiY)
         g.Dispose()
 
         Dim r As New Rectangle        ' A structure to hold our drawing area
@@ -321,7 +320,6 @@ Public Class frmPrintAgDiscount
         ListView3.Columns.Add("Multiplier", 75)
 
         Dim intCount As Integer = 0
-        Dim i As Integer = 0
         Dim j As Integer = 0
         Dim intCount1 As Integer = 0
         Dim strWork1 As String
@@ -345,16 +343,14 @@ Public Class frmPrintAgDiscount
                 strMajMin = strWork1.Substring(0, strWork1.Length - 1)
 
                 Dim strMajMin1 As String() = strMajMin.Split(New Char() {"-"c})
-                Dim strMah As String
                 Dim strMin As String
-                strMah = strMajMin1(0)
                 strMin = strMajMin1(1)
 
                 ' mstrMajMinLess1 ends up holding subitem 0 of the last source row, which is the
                 ' value get_ssp_description filters on.
                 mstrMajMinLess1 = (Form1.ListView1.Items(j).SubItems(0).Text)
                 strDescription = ""
-                If Form1.mstrPCmaj(intCount1) & "-" & Form1.mstrPCmin(intCount1) = strMajMin.ToString Then
+                If Form1.mstrPCmaj(intCount1) & "-" & Form1.mstrPCmin(intCount1) = strMajMin Then
 
                     ' The first index whose major-minor matches and has both a type and a
                     ' description is used. A match missing either one lets the scan continue.
@@ -381,7 +377,6 @@ Public Class frmPrintAgDiscount
 
                 intCount1 = intCount1 + 1
             Loop
-            Dim iCount As Integer = 0
 
             Dim items(4) As String
             items(0) = strType
@@ -432,7 +427,6 @@ Public Class frmPrintAgDiscount
     End Sub
 
     Private Sub get_ssp_description()
-        Dim strResults As String = ""
         Dim strUrl2 As String = ""
         strUrl2 = "https://zalranodist" & Form1.strDataLocation & ".epicordistribution.com/odataservice/odata/view/p21_view_price_page?$filter=price_page_uid eq " & mstrMajMinLess1 & "&$select=description"
         Dim request2 As System.Net.WebRequest = System.Net.WebRequest.Create(strUrl2)
@@ -451,7 +445,6 @@ Public Class frmPrintAgDiscount
         dataStream1.Write(byteArray1, 0, byteArray1.Length)
         dataStream1.Close()
             Dim myHttpWebResponse2 As HttpWebResponse = request2.GetResponse()
-            Dim strStatus As String = myHttpWebResponse2.StatusDescription
             Dim streamResponse2 As System.IO.Stream = myHttpWebResponse2.GetResponseStream()
 
             Dim sr2 As StreamReader = New StreamReader(streamResponse2)
@@ -469,7 +462,6 @@ Public Class frmPrintAgDiscount
             myHttpWebResponse2.Close()
         Catch ex As System.Net.WebException
             If ex.Response Is Nothing Then MsgBox(ex.Message)
-            Dim statusCode As HttpStatusCode? = DirectCast(ex.Response, HttpWebResponse)?.StatusCode
 
             Select Case DirectCast(ex.Response, HttpWebResponse)?.StatusCode
                 ' A 404 returns quietly, a 400 shows a message, and a 500 copies the response body
@@ -480,10 +472,9 @@ Public Class frmPrintAgDiscount
                     MsgBox("400 Bad Web Request")
                 Case HttpStatusCode.InternalServerError ' 500
                     frmAuth.txt500Errors.Text = ""
-                    Dim wstr5001 As WebResponse = ex.Response
                     Dim reader As StreamReader = New StreamReader(ex.Response.GetResponseStream())
                     Dim error500 As String = reader.ReadToEnd()
-                    frmAuth.txt500Errors.Text = error500.ToString
+                    frmAuth.txt500Errors.Text = error500
             End Select
             ex.Response?.Close()
         End Try

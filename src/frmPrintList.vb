@@ -100,7 +100,7 @@ Public Class frmPrintList
         End If
 
         ' The logo goes at 20,20 at the picture box's on-screen size, whatever the paper size.
-        Dim Rect As New Rectangle(20, 20, Convert.ToInt32(intImageWidth), Convert.ToInt32(intImageHeight))
+        Dim Rect As New Rectangle(20, 20, intImageWidth, intImageHeight)
         e.Graphics.DrawImage(Form1.PictureBox1.Image, Rect)
 
         ' Only Details view prints the table. Other views print the header block, notice and logo
@@ -124,7 +124,6 @@ Public Class frmPrintList
         ' DPI comes from the form's screen graphics, not the printer.
         Dim objGraphics As Graphics = CreateGraphics()
         Dim intHorizontalDPI As Integer = CInt(objGraphics.DpiX)
-        Dim intVerticalDPI As Integer = CInt(objGraphics.DpiY)
         objGraphics.Dispose()
 
         Dim rcCell As Rectangle = Rectangle.Empty

@@ -32,7 +32,6 @@ Public Class frmPrintPreview
         e.Graphics.DrawString("We reserve the right to change our product's prices at any time without further notice. Print Date: " & Today, SystemFonts.DefaultFont, Brushes.Black, 100, 1000)
         e.Graphics.DrawString("However, if you have ordered but not yet paid for a product, we guarantee the price for one month from when the order was placed.", SystemFonts.DefaultFont, Brushes.Black, 100, 1010)
 
-        Dim stringText As String = "Measure String"
         Dim stringFont As Font = New Font("Arial", 10)
         v = False
         ' SelectedTab matches at most one page, so only one category block draws.

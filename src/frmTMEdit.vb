@@ -8,14 +8,13 @@ Public Class frmTMEdit
             Exit Sub
         Else
             Dim intResult As Integer = MessageBox.Show("This will remove any percentages changed this session" & Chr(13) & "Are you sure you would like to do this?", "Warning!", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
-            ' DialogResult and MsgBoxResult share numeric values, so these cases match; Cancel and
-            ' No both leave without saving.
+            ' Cancel and No both leave without saving.
             Select Case intResult
-                Case MsgBoxResult.Cancel
+                Case DialogResult.Cancel
                     Exit Sub
-                Case MsgBoxResult.No
+                Case DialogResult.No
                     Exit Sub
-                Case MsgBoxResult.Yes
+                Case DialogResult.Yes
                     ' Output mode creates or empties the file in the current working directory.
                     FileOpen(1, "source_7.pmx", OpenMode.Output)
 
