@@ -99,13 +99,13 @@ Partial Public Class Form1
 
             ' This loops while intcount <> Rows.Count, so the body runs once per row. With zero
             ' rows the body never runs and the array is left as it was.
-            Do Until Not intcount <> response2.Rows.Count
+            Do Until intcount = response2.Rows.Count
 
                 ' The array grows by one slot per row. For example, 3 rows give indexes 0 to 2.
                 ReDim Preserve mstrShipToId(intcount)
                 If response2.Rows.Count > 0 Then
 
-                    mstrShipToId(intcount) = (response2.Rows(intcount)(0))
+                    mstrShipToId(intcount) = response2.Rows(intcount)(0)
 
                 End If
 
@@ -208,11 +208,11 @@ Partial Public Class Form1
 
             ' pintCount is a class field and is not reset here. It must be 0 on entry, because the
             ' loop runs until it equals the new row count.
-            Do Until Not pintCount <> response2.Rows.Count
+            Do Until pintCount = response2.Rows.Count
 
                 ReDim Preserve mstrCustShipTo(pintCount)
                 If response2.Rows.Count > 0 Then
-                    mstrCustShipTo(pintCount) = (response2.Rows(pintCount)(0))
+                    mstrCustShipTo(pintCount) = response2.Rows(pintCount)(0)
                     ' call_GetShipToName reads mstrCustShipTo(pintCount). It must run after this
                     ' slot is filled and before pintCount moves on.
                     Call call_GetShipToName()
@@ -311,13 +311,13 @@ Partial Public Class Form1
             Dim value2 As String = myJObject.SelectToken("value").ToString
             Dim response2 = JsonConvert.DeserializeObject(Of DataTable)(value2)
 
-            Do Until Not intCount <> response2.Rows.Count
+            Do Until intCount = response2.Rows.Count
 
                 ReDim Preserve mstrCustName(intCount)
 
                 If response2.Rows.Count > 0 Then
 
-                    mstrCustName(intCount) = (response2.Rows(intCount)(0))
+                    mstrCustName(intCount) = response2.Rows(intCount)(0)
 
                     With cmbCustName
 
@@ -478,8 +478,8 @@ Partial Public Class Form1
                 ' Column 0 is ship_to_id and column 1 is customer_id, in $select order. The
                 ' ship-to id goes into cmbBranch and the customer id into txtID;
                 ' get_all_price_page_data and get_priceBook later use these as price_book_id.
-                cmbBranch.Text = (response2.Rows(0)(0))
-                txtID.Text = (response2.Rows(0)(1))
+                cmbBranch.Text = response2.Rows(0)(0)
+                txtID.Text = response2.Rows(0)(1)
 
                 Me.Refresh()
 
@@ -604,13 +604,13 @@ Partial Public Class Form1
             Dim value2 As String = myJObject.SelectToken("value").ToString
             Dim response2 = JsonConvert.DeserializeObject(Of DataTable)(value2)
 
-            Do Until Not intcount <> response2.Rows.Count
+            Do Until intcount = response2.Rows.Count
 
 
                 If response2.Rows.Count > 0 Then
 
                     ' When several rows come back, the last one wins.
-                    mstrPriceBookUID = (response2.Rows(intcount)(0))
+                    mstrPriceBookUID = response2.Rows(intcount)(0)
 
                 End If
 
@@ -707,12 +707,12 @@ Partial Public Class Form1
             Dim value2 As String = myJObject.SelectToken("value").ToString
             Dim response2 = JsonConvert.DeserializeObject(Of DataTable)(value2)
 
-            Do Until Not intcount <> response2.Rows.Count
+            Do Until intcount = response2.Rows.Count
 
 
                 If response2.Rows.Count > 0 Then
                     ReDim Preserve mstrPricePageUID(intcount)
-                    mstrPricePageUID(intcount) = (response2.Rows(intcount)(0))
+                    mstrPricePageUID(intcount) = response2.Rows(intcount)(0)
 
                 End If
 
@@ -830,9 +830,9 @@ Partial Public Class Form1
                 ReDim Preserve mstSelectedPricePageUIDResponse(mintSelectedSPPCount)
                 ' Column 1 is row_status_flag. The book UID is kept only when the flag is "704".
                 ' Otherwise mstrPriceBookId stays empty.
-                strRowStatus = (response2.Rows(0)(1).ToString())
+                strRowStatus = response2.Rows(0)(1).ToString()
                 If strRowStatus = "704" Then
-                    mstrPriceBookId = (response2.Rows(0)(0))
+                    mstrPriceBookId = response2.Rows(0)(0)
                 End If
             End If
 
@@ -939,9 +939,9 @@ Partial Public Class Form1
             ' With zero rows the array stays Nothing, as set in get_all_price_page_data.
             If response2.Rows.Count > 0 Then
                 intcount = 0
-                Do Until Not intcount <> response2.Rows.Count
+                Do Until intcount = response2.Rows.Count
                     ReDim Preserve mstrPricePageUIDs(intcount)
-                    mstrPricePageUIDs(intcount) = (response2.Rows(intcount)(0))
+                    mstrPricePageUIDs(intcount) = response2.Rows(intcount)(0)
                     intcount = intcount + 1
                 Loop
 

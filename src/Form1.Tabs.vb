@@ -62,7 +62,7 @@ Partial Public Class Form1
         Dim intCounter As Integer = 0
         Dim blnMatch As Boolean = False  'set up variable to tell when match is found
         mintTMCustCount = 0
-        While (intStrArrayIndex = mintCustomerCount) = False
+        While intStrArrayIndex <> mintCustomerCount
             While intCounter <> frmTMEdit.cmbTMAccount.Items.Count
                 ' Only upper-cased text is ever added, so "abc" and "ABC" end up as one item.
                 If frmTMEdit.cmbTMAccount.Items(intCounter) = UCase(strCustTM(intStrArrayIndex)) Then
@@ -177,12 +177,12 @@ Partial Public Class Form1
                     Else
                         RadCab7.Visible = True
                     End If
-                    radCab1.Text = strPer1((intCountCounter))
-                    radCab2.Text = strPer2((intCountCounter))
-                    radCab3.Text = strPer3((intCountCounter))
-                    RadCab4.Text = strPer4((intCountCounter))
-                    RadCab5.Text = strPer5((intCountCounter))
-                    RadCab7.Text = strPer7((intCountCounter))
+                    radCab1.Text = strPer1(intCountCounter)
+                    radCab2.Text = strPer2(intCountCounter)
+                    radCab3.Text = strPer3(intCountCounter)
+                    RadCab4.Text = strPer4(intCountCounter)
+                    RadCab5.Text = strPer5(intCountCounter)
+                    RadCab7.Text = strPer7(intCountCounter)
                 End If
                 intCountCounter = intCountCounter + 1
             End While
@@ -252,12 +252,12 @@ Partial Public Class Form1
                     Else
                         RadCab7.Visible = True
                     End If
-                    radCab1.Text = strPer1((intCountCounter))
-                    radCab2.Text = strPer2((intCountCounter))
-                    radCab3.Text = strPer3((intCountCounter))
-                    RadCab4.Text = strPer4((intCountCounter))
-                    RadCab5.Text = strPer5((intCountCounter))
-                    RadCab7.Text = strPer7((intCountCounter))
+                    radCab1.Text = strPer1(intCountCounter)
+                    radCab2.Text = strPer2(intCountCounter)
+                    radCab3.Text = strPer3(intCountCounter)
+                    RadCab4.Text = strPer4(intCountCounter)
+                    RadCab5.Text = strPer5(intCountCounter)
+                    RadCab7.Text = strPer7(intCountCounter)
                 End If
                 intCountCounter = intCountCounter + 1
             End While
@@ -328,12 +328,12 @@ Partial Public Class Form1
                     Else
                         RadCab7.Visible = True
                     End If
-                    radCab1.Text = strPer1((intCountCounter))
-                    radCab2.Text = strPer2((intCountCounter))
-                    radCab3.Text = strPer3((intCountCounter))
-                    RadCab4.Text = strPer4((intCountCounter))
-                    RadCab5.Text = strPer5((intCountCounter))
-                    RadCab7.Text = strPer7((intCountCounter))
+                    radCab1.Text = strPer1(intCountCounter)
+                    radCab2.Text = strPer2(intCountCounter)
+                    radCab3.Text = strPer3(intCountCounter)
+                    RadCab4.Text = strPer4(intCountCounter)
+                    RadCab5.Text = strPer5(intCountCounter)
+                    RadCab7.Text = strPer7(intCountCounter)
                 End If
                 intCountCounter = intCountCounter + 1
             End While
@@ -404,12 +404,12 @@ Partial Public Class Form1
                     Else
                         RadCab7.Visible = True
                     End If
-                    radCab1.Text = strPer1((intCountCounter))
-                    radCab2.Text = strPer2((intCountCounter))
-                    radCab3.Text = strPer3((intCountCounter))
-                    RadCab4.Text = strPer4((intCountCounter))
-                    RadCab5.Text = strPer5((intCountCounter))
-                    RadCab7.Text = strPer7((intCountCounter))
+                    radCab1.Text = strPer1(intCountCounter)
+                    radCab2.Text = strPer2(intCountCounter)
+                    radCab3.Text = strPer3(intCountCounter)
+                    RadCab4.Text = strPer4(intCountCounter)
+                    RadCab5.Text = strPer5(intCountCounter)
+                    RadCab7.Text = strPer7(intCountCounter)
                 End If
                 intCountCounter = intCountCounter + 1
             End While

@@ -107,7 +107,7 @@ Partial Public Class Form1
             ' "100" and tier B give "PL-100B". get_PPUID_data is called before the counter moves,
             ' so the newest page is at index mintSelectedSPPCount.
             While intSPS <> strCablist.Length
-                If dgvCab.Rows((mintCountCab)).Cells("CabBrand").Value.ToString = strCablist(intSPS).ToString Then
+                If dgvCab.Rows(mintCountCab).Cells("CabBrand").Value.ToString = strCablist(intSPS).ToString Then
                     ReDim Preserve mstSelectedPricePage(mintSelectedSPPCount)
                     mstSelectedPricePage(mintSelectedSPPCount) = mstrPCmaj(intSPS).ToString & "-" & mstrPCmin(intSPS).ToString & mstrMajMinSuffix.ToString
                     get_PPUID_data()
@@ -199,7 +199,7 @@ Partial Public Class Form1
             dudPlbg.SelectedIndex = dudPlbg.SelectedIndex + 1
             Do Until intSPS = strCablist.Length
                 ' "End of List" entries in strCablist never produce a price page for plumbing.
-                If strCablist(intSPS).ToString <> "End of List" And dgvPlumbing.Rows((mintCountPlbg)).Cells("PlbBrand1").Value.ToString = strCablist(intSPS).ToString Then
+                If strCablist(intSPS).ToString <> "End of List" And dgvPlumbing.Rows(mintCountPlbg).Cells("PlbBrand1").Value.ToString = strCablist(intSPS).ToString Then
                     ReDim Preserve mstSelectedPricePage(mintSelectedSPPCount)
                     mstSelectedPricePage(mintSelectedSPPCount) = mstrPCmaj(intSPS).ToString & "-" & mstrPCmin(intSPS).ToString & mstrMajMinSuffix.ToString
                     get_PPUID_data()
@@ -278,7 +278,7 @@ Partial Public Class Form1
             End If
             dudCounter.SelectedIndex = dudCounter.SelectedIndex + 1
             While intSPS <> strCablist.Length
-                If dgvCounter.Rows((mintCountCount)).Cells("CountBrand").Value.ToString = strCablist(intSPS).ToString Then
+                If dgvCounter.Rows(mintCountCount).Cells("CountBrand").Value.ToString = strCablist(intSPS).ToString Then
                     ReDim Preserve mstSelectedPricePage(mintSelectedSPPCount)
                     mstSelectedPricePage(mintSelectedSPPCount) = mstrPCmaj(intSPS).ToString & "-" & mstrPCmin(intSPS).ToString & mstrMajMinSuffix.ToString
                     get_PPUID_data()
@@ -357,7 +357,7 @@ Partial Public Class Form1
             End If
             dudHardware.SelectedIndex = dudHardware.SelectedIndex + 1
             While intSPS <> strCablist.Length
-                If dgvHardware.Rows((mintCountHDW)).Cells("HDWBrand").Value.ToString = strCablist(intSPS).ToString Then
+                If dgvHardware.Rows(mintCountHDW).Cells("HDWBrand").Value.ToString = strCablist(intSPS).ToString Then
                     ReDim Preserve mstSelectedPricePage(mintSelectedSPPCount)
                     mstSelectedPricePage(mintSelectedSPPCount) = mstrPCmaj(intSPS).ToString & "-" & mstrPCmin(intSPS).ToString & mstrMajMinSuffix.ToString
                     get_PPUID_data()

@@ -188,7 +188,7 @@ errors As System.Net.Security.SslPolicyErrors) _
             Input(1, x)
         Loop
         FileClose(1)
-        If (x <> mVerNo.ToString()) = True Then
+        If x <> mVerNo.ToString() Then
             MsgBox("An Update is available. Updating will proceed now.")
             My.Computer.Network.DownloadFile("https://updates.example/matrix/update.exe", "update.exe", "", "", True, 10, True)
 

@@ -336,7 +336,7 @@ Public Class frmPrintAgDiscount
 
             Do Until intCount1 = Form1.mstrPCmaj.Count
 
-                strWork1 = (Form1.ListView1.Items(j).SubItems(1).Text)
+                strWork1 = Form1.ListView1.Items(j).SubItems(1).Text
                 ' Drops the last character of subitem 1 and splits the rest at "-". For example,
                 ' "12-34x" gives "12-34", with major "12" and minor "34". Empty text throws in
                 ' Substring, and text without a "-" throws at strMajMin1(1).
@@ -348,7 +348,7 @@ Public Class frmPrintAgDiscount
 
                 ' mstrMajMinLess1 ends up holding subitem 0 of the last source row, which is the
                 ' value get_ssp_description filters on.
-                mstrMajMinLess1 = (Form1.ListView1.Items(j).SubItems(0).Text)
+                mstrMajMinLess1 = Form1.ListView1.Items(j).SubItems(0).Text
                 strDescription = ""
                 If Form1.mstrPCmaj(intCount1) & "-" & Form1.mstrPCmin(intCount1) = strMajMin Then
 
@@ -364,7 +364,7 @@ Public Class frmPrintAgDiscount
 
                 Else
                     If strDescription = "" Then
-                        strDescription = (Form1.ListView1.Items(j).SubItems(2).Text)
+                        strDescription = Form1.ListView1.Items(j).SubItems(2).Text
                         strType = "Obsolete"
 
                         strDescription = ""

@@ -38,7 +38,7 @@ Public Class frmPrintPreview
         If Form1.tbStrip.SelectedTab Is Form1.TabPage1 Then
             i = 0
             e.Graphics.DrawString("Plumbing", stringFont, Brushes.Black, 100, 200)
-            While Not (i = Form1.dgvPlumbing.Rows.Count)
+            While i <> Form1.dgvPlumbing.Rows.Count
                 If Not i = Form1.dgvPlumbing.Rows.Count Then
                     e.Graphics.DrawString(Form1.dgvPlumbing.Rows(i).Cells("PlbBrand1").Value.ToString(), stringFont, System.Drawing.Brushes.Black, x, y)
                     e.Graphics.DrawString(Form1.dgvPlumbing.Rows(i).Cells("PlbPercentage1").Value.ToString(), stringFont, System.Drawing.Brushes.Black, z, y)
@@ -73,7 +73,7 @@ Public Class frmPrintPreview
             z = 350
             i = 0
             e.Graphics.DrawString("Cabinetry-Kitchen & Bath", stringFont, Brushes.Black, 100, 200)
-            While Not (i = Form1.dgvCab.Rows.Count)
+            While i <> Form1.dgvCab.Rows.Count
                 If Not i = Form1.dgvCab.Rows.Count Then
                     e.Graphics.DrawString(Form1.dgvCab.Rows(i).Cells("CabBrand").Value.ToString(), stringFont, System.Drawing.Brushes.Black, x, y)
                     e.Graphics.DrawString(Form1.dgvCab.Rows(i).Cells("CabPercentage").Value.ToString(), stringFont, System.Drawing.Brushes.Black, z, y)
@@ -104,7 +104,7 @@ Public Class frmPrintPreview
             x = 50
             z = 400
             e.Graphics.DrawString("Countertops-Vanity Tops", stringFont, Brushes.Black, 100, 200)
-            While Not (i = Form1.dgvCounter.Rows.Count)
+            While i <> Form1.dgvCounter.Rows.Count
                 If Not i = Form1.dgvCounter.Rows.Count Then
                     e.Graphics.DrawString(Form1.dgvCounter.Rows(i).Cells("CountBrand").Value.ToString(), stringFont, System.Drawing.Brushes.Black, x, y)
                     e.Graphics.DrawString(Form1.dgvCounter.Rows(i).Cells("CountPercentage").Value.ToString(), stringFont, System.Drawing.Brushes.Black, z, y)
@@ -133,7 +133,7 @@ Public Class frmPrintPreview
             x = 50
             z = 400
             e.Graphics.DrawString("Hardware", stringFont, Brushes.Black, 100, 200)
-            While Not (i = Form1.dgvHardware.Rows.Count)
+            While i <> Form1.dgvHardware.Rows.Count
                 If Not i = Form1.dgvHardware.Rows.Count Then
                     e.Graphics.DrawString(Form1.dgvHardware.Rows(i).Cells("HDWBrand").Value.ToString(), stringFont, System.Drawing.Brushes.Black, x, y)
                     e.Graphics.DrawString(Form1.dgvHardware.Rows(i).Cells("HDWPercentage").Value.ToString(), stringFont, System.Drawing.Brushes.Black, z, y)
