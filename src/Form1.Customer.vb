@@ -145,7 +145,7 @@ Partial Public Class Form1
             ' mstrToken is stored before Scope, SessionId and ExpiresIn are read, so if one of
             ' those is missing the exception lands in the Catch without losing the token.
             mstrToken = Obj.SelectToken("AccessToken").ToString
-            mstrToken = mstrToken.Replace("""".ToString, "")
+            mstrToken = mstrToken.Replace("""", "")
             Dim Scope = Obj.SelectToken("Scope").ToString
             Dim SessionId = Obj.SelectToken("SessionId").ToString
             Dim ExpiresIn = Obj.SelectToken("ExpiresIn").ToString
@@ -209,7 +209,7 @@ Partial Public Class Form1
                         Dim text As String
                         Dim reader As New StreamReader(wex.Response.GetResponseStream)
                         text = reader.ReadToEnd
-                        frmAuth.txt500Errors.Text = text.ToString
+                        frmAuth.txt500Errors.Text = text
                         fiveHundred_error()
 
                 End Select
@@ -231,7 +231,7 @@ Partial Public Class Form1
                             ' Read moves from the AccessToken start tag to its text node, which
                             ' holds the token value.
                             If reader.Read() Then
-                                v2Token(i) = reader.Value.Trim().ToString
+                                v2Token(i) = reader.Value.Trim()
                                 ' ReDim Preserve grows the array to i + 1 elements and keeps
                                 ' earlier tokens; for example i = 1 gives two elements.
                                 ReDim Preserve mstrOdataV2Tokens(i)
@@ -266,7 +266,7 @@ Partial Public Class Form1
                     ' Return the text for each node.
                     If reader.Name = "ErrorMessage" Then
                         If reader.Read Then
-                            MsgBox(reader.Value.Trim().ToString)
+                            MsgBox(reader.Value.Trim())
                         End If
                     End If
                 End If
@@ -308,7 +308,7 @@ Partial Public Class Form1
                     Dim text As String
                     Dim reader As New StreamReader(wex.Response.GetResponseStream)
                     text = reader.ReadToEnd
-                    frmAuth.txt500Errors.Text = text.ToString
+                    frmAuth.txt500Errors.Text = text
                     fiveHundred_error()
             End Select
             wex.Response?.Close()
@@ -370,31 +370,31 @@ Partial Public Class Form1
                     'Loop through the various elements we need to get the names
                     If reader.Name = "MailAddress1" Then
                         If reader.Read Then
-                            txtAddress.Text = reader.Value.Trim().ToString
+                            txtAddress.Text = reader.Value.Trim()
                         End If
                     ElseIf reader.Name = "MailCity" Then
                         If reader.Read Then
-                            txtCity.Text = reader.Value.Trim().ToString
+                            txtCity.Text = reader.Value.Trim()
                         End If
                     ElseIf reader.Name = "MailState" Then
                         If reader.Read Then
-                            txtState.Text = reader.Value.Trim().ToString
+                            txtState.Text = reader.Value.Trim()
                         End If
                     ElseIf reader.Name = "MailPostalCode" Then
                         If reader.Read Then
-                            txtZip.Text = reader.Value.Trim().ToString
+                            txtZip.Text = reader.Value.Trim()
                         End If
                     ElseIf reader.Name = "CentralPhoneNumber" Then
                         If reader.Read Then
-                            txtPhone.Text = reader.Value.Trim().ToString
+                            txtPhone.Text = reader.Value.Trim()
                         End If
                     ElseIf reader.Name = "EmailAddress" Then
                         If reader.Read Then
-                            txtBillEmail.Text = reader.Value.Trim().ToString
+                            txtBillEmail.Text = reader.Value.Trim()
                         End If
                     ElseIf reader.Name = "CentralFaxNumber" Then
                         If reader.Read Then
-                            txtFax.Text = reader.Value.Trim().ToString
+                            txtFax.Text = reader.Value.Trim()
                         End If
                     End If
                 End If
@@ -436,7 +436,7 @@ Partial Public Class Form1
                     Dim text As String
                     Dim reader As New StreamReader(wex.Response.GetResponseStream)
                     text = reader.ReadToEnd
-                    frmAuth.txt500Errors.Text = text.ToString
+                    frmAuth.txt500Errors.Text = text
                     fiveHundred_error()
             End Select
             wex.Response?.Close()
@@ -525,7 +525,7 @@ Partial Public Class Form1
                         Dim text As String
                         Dim reader As New StreamReader(wex.Response.GetResponseStream)
                         text = reader.ReadToEnd
-                        frmAuth.txt500Errors.Text = text.ToString
+                        frmAuth.txt500Errors.Text = text
                         fiveHundred_error()
 
                 End Select
@@ -543,7 +543,7 @@ Partial Public Class Form1
                         'Loop through the various element we need to get the names
                         If reader.Name = "CustomerName" Then
                             If reader.Read() Then
-                                cmbCustName.Text = reader.Value.Trim().ToString
+                                cmbCustName.Text = reader.Value.Trim()
                             End If
                         End If
                     End If
@@ -644,7 +644,7 @@ Partial Public Class Form1
                     Dim text As String
                     Dim reader As New StreamReader(wex.Response.GetResponseStream)
                     text = reader.ReadToEnd
-                    frmAuth.txt500Errors.Text = text.ToString
+                    frmAuth.txt500Errors.Text = text
             End Select
             wex.Response?.Close()
         End Try
@@ -724,7 +724,7 @@ Partial Public Class Form1
                     Dim text As String
                     Dim reader As New StreamReader(wex.Response.GetResponseStream)
                     text = reader.ReadToEnd
-                    frmAuth.txt500Errors.Text = text.ToString
+                    frmAuth.txt500Errors.Text = text
             End Select
             wex.Response?.Close()
         End Try
@@ -802,7 +802,7 @@ Partial Public Class Form1
                     Dim text As String
                     Dim reader As New StreamReader(wex.Response.GetResponseStream)
                     text = reader.ReadToEnd
-                    frmAuth.txt500Errors.Text = text.ToString
+                    frmAuth.txt500Errors.Text = text
             End Select
             wex.Response?.Close()
         End Try

@@ -157,7 +157,7 @@ Partial Public Class Form1
                     ' For a 500, the server's error body is read from the exception's response and
                     ' shown on frmAuth rather than in a message box.
                     Dim ErrorStr As String = New StreamReader(e.Response.GetResponseStream()).ReadToEnd()
-                    frmAuth.txt500Errors.Text = ErrorStr.ToString
+                    frmAuth.txt500Errors.Text = ErrorStr
             End Select
             e.Response?.Close()
         Finally
@@ -305,7 +305,7 @@ Partial Public Class Form1
                 Case HttpStatusCode.InternalServerError
                     frmAuth.txt500Errors.Text = ""
                     Dim ErrorStr As String = New StreamReader(e.Response.GetResponseStream()).ReadToEnd()
-                    frmAuth.txt500Errors.Text = ErrorStr.ToString
+                    frmAuth.txt500Errors.Text = ErrorStr
             End Select
             e.Response?.Close()
         Finally
@@ -386,7 +386,7 @@ Partial Public Class Form1
                 Case HttpStatusCode.InternalServerError
                     frmAuth.txt500Errors.Text = ""
                     Dim ErrorStr As String = New StreamReader(e.Response.GetResponseStream()).ReadToEnd()
-                    frmAuth.txt500Errors.Text = ErrorStr.ToString
+                    frmAuth.txt500Errors.Text = ErrorStr
             End Select
             e.Response?.Close()
         Finally
@@ -456,7 +456,7 @@ Partial Public Class Form1
                 Case HttpStatusCode.InternalServerError
                     frmAuth.txt500Errors.Text = ""
                     Dim ErrorStr As String = New StreamReader(e.Response.GetResponseStream()).ReadToEnd()
-                    frmAuth.txt500Errors.Text = ErrorStr.ToString
+                    frmAuth.txt500Errors.Text = ErrorStr
             End Select
             e.Response?.Close()
         Finally
@@ -512,7 +512,7 @@ Partial Public Class Form1
                 Case HttpStatusCode.InternalServerError
                     frmAuth.txt500Errors.Text = ""
                     Dim ErrorStr As String = New StreamReader(e.Response.GetResponseStream()).ReadToEnd()
-                    frmAuth.txt500Errors.Text = ErrorStr.ToString
+                    frmAuth.txt500Errors.Text = ErrorStr
             End Select
             e.Response?.Close()
             Exit Sub
@@ -640,7 +640,7 @@ Partial Public Class Form1
                 Case HttpStatusCode.InternalServerError
                     frmAuth.txt500Errors.Text = ""
                     Dim ErrorStr As String = New StreamReader(e.Response.GetResponseStream()).ReadToEnd()
-                    frmAuth.txt500Errors.Text = ErrorStr.ToString
+                    frmAuth.txt500Errors.Text = ErrorStr
             End Select
             e.Response?.Close()
         Finally

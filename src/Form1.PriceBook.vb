@@ -141,7 +141,7 @@ Partial Public Class Form1
                     frmAuth.txt500Errors.Text = ""
                     'Quick way to read the stream as text:
                     Dim error500 = New StreamReader(ex.Response.GetResponseStream()).ReadToEnd()
-                    frmAuth.txt500Errors.Text = error500.ToString
+                    frmAuth.txt500Errors.Text = error500
 
             End Select
             ex.Response?.Close()
@@ -245,7 +245,7 @@ Partial Public Class Form1
                     frmAuth.txt500Errors.Text = ""
                     'Quick way to read the stream as text:
                     Dim error500 = New StreamReader(ex.Response.GetResponseStream()).ReadToEnd()
-                    frmAuth.txt500Errors.Text = error500.ToString
+                    frmAuth.txt500Errors.Text = error500
 
             End Select
             ex.Response?.Close()
@@ -354,7 +354,7 @@ Partial Public Class Form1
                     frmAuth.txt500Errors.Text = ""
                     'Quick way to read the stream as text:
                     Dim error500 = New StreamReader(ex.Response.GetResponseStream()).ReadToEnd()
-                    frmAuth.txt500Errors.Text = error500.ToString
+                    frmAuth.txt500Errors.Text = error500
 
             End Select
             ex.Response?.Close()
@@ -508,7 +508,7 @@ Partial Public Class Form1
                     frmAuth.txt500Errors.Text = ""
                     'Quick way to read the stream as text:
                     Dim error500 = New StreamReader(ex.Response.GetResponseStream()).ReadToEnd()
-                    frmAuth.txt500Errors.Text = error500.ToString
+                    frmAuth.txt500Errors.Text = error500
 
             End Select
             ex.Response?.Close()
@@ -642,7 +642,7 @@ Partial Public Class Form1
                     frmAuth.txt500Errors.Text = ""
                     'Quick way to read the stream as text:
                     Dim error500 = New StreamReader(ex.Response.GetResponseStream()).ReadToEnd()
-                    frmAuth.txt500Errors.Text = error500.ToString
+                    frmAuth.txt500Errors.Text = error500
 
             End Select
             ex.Response?.Close()
@@ -744,7 +744,7 @@ Partial Public Class Form1
                     frmAuth.txt500Errors.Text = ""
                     'Quick way to read the stream as text:
                     Dim error500 = New StreamReader(ex.Response.GetResponseStream()).ReadToEnd()
-                    frmAuth.txt500Errors.Text = error500.ToString
+                    frmAuth.txt500Errors.Text = error500
 
             End Select
             ex.Response?.Close()
@@ -859,7 +859,7 @@ Partial Public Class Form1
                     frmAuth.txt500Errors.Text = ""
                     'Quick way to read the stream as text:
                     Dim error500 = New StreamReader(ex.Response.GetResponseStream()).ReadToEnd()
-                    frmAuth.txt500Errors.Text = error500.ToString
+                    frmAuth.txt500Errors.Text = error500
 
             End Select
             ex.Response?.Close()
@@ -970,7 +970,7 @@ Partial Public Class Form1
                     frmAuth.txt500Errors.Text = ""
                     'Quick way to read the stream as text:
                     Dim error500 = New StreamReader(ex.Response.GetResponseStream()).ReadToEnd()
-                    frmAuth.txt500Errors.Text = error500.ToString
+                    frmAuth.txt500Errors.Text = error500
 
             End Select
             ex.Response?.Close()

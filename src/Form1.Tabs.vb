@@ -491,16 +491,16 @@ Partial Public Class Form1
             MsgBox("Please make changes once all rows have been completed.", MsgBoxStyle.Exclamation)
             Exit Sub
         Else
-            Dim strRow As String
+            Dim intRow As Integer
             Dim intLoopCounter As Integer = 0
             Dim intPercentageCounter As Integer = 0
 
-            strRow = dgvCounter.CurrentRow.Index.ToString
-            frmEdit.Text = dgvCounter.Rows(strRow).Cells("CountBrand").Value & "     " & dgvCounter.Rows(strRow).Cells("CountPercentage").Value
+            intRow = dgvCounter.CurrentRow.Index
+            frmEdit.Text = dgvCounter.Rows(intRow).Cells("CountBrand").Value & "     " & dgvCounter.Rows(intRow).Cells("CountPercentage").Value
             frmEdit.Show()
 
             While intLoopCounter <> mintTotalCount
-                If dgvCounter.Rows(strRow).Cells("CountBrand").Value = strCablist(intPercentageCounter) Then
+                If dgvCounter.Rows(intRow).Cells("CountBrand").Value = strCablist(intPercentageCounter) Then
                     'radCab1 Radio Button
                     If strPer1(intPercentageCounter) = "" Then
                         frmEdit.radCab1.Visible = False

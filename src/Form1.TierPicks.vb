@@ -590,7 +590,7 @@ Partial Public Class Form1
                     ' The 500 response body is placed in frmAuth before fiveHundred_error runs.
                     frmAuth.txt500Errors.Text = ""
                     Dim resp = New StreamReader(ex.Response.GetResponseStream()).ReadToEnd()
-                    frmAuth.txt500Errors.Text = resp.ToString
+                    frmAuth.txt500Errors.Text = resp
                     fiveHundred_error()
             End Select
             ex.Response?.Close()

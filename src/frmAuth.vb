@@ -28,23 +28,23 @@ Public Class frmAuth
                         ' Read moves to the node after the start tag, which is expected to be the
                         ' element's text.
                         If reader.Read Then
-                            txtToken.Text = reader.Value.Trim().ToString()
+                            txtToken.Text = reader.Value.Trim()
                         End If
                     ElseIf reader.Name = "ExpiresIn" Then
                         If reader.Read Then
-                            txtExpire.Text = reader.Value.Trim().ToString()
+                            txtExpire.Text = reader.Value.Trim()
                         End If
                     ElseIf reader.Name = "Scope" Then
                         If reader.Read Then
-                            txtScope.Text = reader.Value.Trim().ToString()
+                            txtScope.Text = reader.Value.Trim()
                         End If
                     ElseIf reader.Name = "SessionId" Then
                         If reader.Read Then
-                            txtSessionId.Text = reader.Value.Trim().ToString()
+                            txtSessionId.Text = reader.Value.Trim()
                         End If
                     ElseIf reader.Name = "ConsumerUid" Then
                         If reader.Read Then
-                            txtUid.Text = reader.Value.Trim().ToString()
+                            txtUid.Text = reader.Value.Trim()
                         End If
                     End If
                 End If

@@ -116,7 +116,7 @@ Public Class frmPageList
                 ReDim mstrSelectedPageDetail(1)
                 ReDim mstrSelectedPageDetail(2)
                 ReDim mstrSelectedPageDetail(3)
-                arrRow(0) = cmbProduct.Text.ToString
+                arrRow(0) = cmbProduct.Text
                 arrRow(1) = mstrCustIDList(x)
                 ' mstrCustSwap carries the current customer ID into call_GetCustomerName and
                 ' get_pricebook_uid, so it has to be set before both calls. get_pricebook_uid
@@ -237,7 +237,7 @@ Public Class frmPageList
                 Case HttpStatusCode.InternalServerError
                     frmAuth.txt500Errors.Text = ""
                     Dim exResp As String = New StreamReader(ex.Response.GetResponseStream()).ReadToEnd()
-                    frmAuth.txt500Errors.Text = exResp.ToString
+                    frmAuth.txt500Errors.Text = exResp
             End Select
             ex.Response?.Close()
         End Try
@@ -333,7 +333,7 @@ Public Class frmPageList
                 Case HttpStatusCode.InternalServerError
                     frmAuth.txt500Errors.Text = ""
                     Dim exResp As String = New StreamReader(ex.Response.GetResponseStream()).ReadToEnd()
-                    frmAuth.txt500Errors.Text = exResp.ToString
+                    frmAuth.txt500Errors.Text = exResp
             End Select
             ex.Response?.Close()
         End Try
@@ -402,7 +402,7 @@ Public Class frmPageList
                 Case HttpStatusCode.InternalServerError
                     frmAuth.txt500Errors.Text = ""
                     Dim exResp As String = New StreamReader(ex.Response.GetResponseStream()).ReadToEnd()
-                    frmAuth.txt500Errors.Text = exResp.ToString
+                    frmAuth.txt500Errors.Text = exResp
             End Select
             ex.Response?.Close()
         End Try
@@ -463,7 +463,7 @@ Public Class frmPageList
                 Case System.Net.HttpStatusCode.InternalServerError
                     frmAuth.txt500Errors.Text = ""
                     Dim exResp As String = New System.IO.StreamReader(ex.Response.GetResponseStream()).ReadToEnd()
-                    frmAuth.txt500Errors.Text = exResp.ToString
+                    frmAuth.txt500Errors.Text = exResp
             End Select
             ex.Response?.Close()
         End Try
@@ -592,7 +592,7 @@ Public Class frmPageList
                 Case System.Net.HttpStatusCode.InternalServerError
                     frmAuth.txt500Errors.Text = ""
                     Dim exResp As String = New System.IO.StreamReader(ex.Response.GetResponseStream()).ReadToEnd()
-                    frmAuth.txt500Errors.Text = exResp.ToString
+                    frmAuth.txt500Errors.Text = exResp
             End Select
             ex.Response?.Close()
         End Try
@@ -662,7 +662,7 @@ Public Class frmPageList
                     Case System.Net.HttpStatusCode.InternalServerError
                         frmAuth.txt500Errors.Text = ""
                         Dim exResp As String = New System.IO.StreamReader(ex.Response.GetResponseStream()).ReadToEnd()
-                        frmAuth.txt500Errors.Text = exResp.ToString
+                        frmAuth.txt500Errors.Text = exResp
                 End Select
                 ex.Response?.Close()
             End Try
