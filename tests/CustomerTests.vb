@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports P = WindowsApplication1.My.MyProject
 
 ''' <summary>
-''' Jobs 5 to 12: a customer, the ship-to, walking a tab, special net, editing a row, Submit,
+''' A customer, the ship-to, walking a tab, special net, editing a row, Submit,
 ''' deleting rows and sorting, against the P21 stand-in.
 ''' </summary>
 <TestFixture>

@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports P = WindowsApplication1.My.MyProject
 
 ''' <summary>
-''' Jobs 13 to 18: the print list, Print Options, the product checklist, Reset, the settings and
+''' The print list, Print Options, the product checklist, Reset, the settings and
 ''' the product-line restrictions.
 ''' </summary>
 <TestFixture>

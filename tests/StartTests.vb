@@ -1,7 +1,7 @@
 Imports P = WindowsApplication1.My.MyProject
 
 ''' <summary>
-''' Jobs 1 to 4: first use, saving the settings, the start and the update.
+''' First use, saving the settings, the start and the update.
 ''' </summary>
 <TestFixture>
 Public Class StartTests
