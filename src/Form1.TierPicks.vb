@@ -413,6 +413,32 @@ Partial Public Class Form1
         End If
     End Sub
 
+    ''' <summary>
+    ''' A tier picked in frmEdit: every page picked for the brand takes the new tier letter and is
+    ''' looked up again at its own index, as a pick looks it up, so Submit sends the edited tier.
+    ''' </summary>
+    Friend Sub replace_picked_pages(ByVal strBrand As String, ByVal strSuffix As String)
+        Dim intPicked As Integer = mintSelectedSPPCount
+        For intSPS As Integer = 0 To strCablist.Length - 1
+            Dim strLine As String = mstrPCmaj(intSPS) & "-" & mstrPCmin(intSPS)
+            For intPage As Integer = 0 To intPicked - 1
+                If strCablist(intSPS) = strBrand And mstSelectedPricePage(intPage).Remove(mstSelectedPricePage(intPage).Length - 1) = strLine Then
+                    mstSelectedPricePage(intPage) = strLine & strSuffix
+                    ' get_PPUID_data cuts the UID array back to this index; the later UIDs are
+                    ' put back unless the array was shorter than that (a failed last pick).
+                    Dim strUIDs() As String = mstSelectedPricePageUIDResponse
+                    mintSelectedSPPCount = intPage
+                    get_PPUID_data()
+                    If strUIDs?.Length > mstSelectedPricePageUIDResponse?.Length Then
+                        strUIDs(intPage) = mstSelectedPricePageUIDResponse(intPage)
+                        mstSelectedPricePageUIDResponse = strUIDs
+                    End If
+                End If
+            Next
+        Next
+        mintSelectedSPPCount = intPicked
+    End Sub
+
     Private Sub radCab1_Click(sender As Object, e As EventArgs) Handles radCab1.Click
         Populate_Rows()
     End Sub

@@ -166,16 +166,30 @@ Public Class CustomerTests
         form1.dgvPlumbing.CurrentCell = form1.dgvPlumbing.Rows(0).Cells(0)
         raise(form1.dgvPlumbing, "OnCellContentClick", New DataGridViewCellEventArgs(0, 0))
         CollectionAssert.Contains(Seen, "Please make changes once all rows have been completed.")
-        form1.radCab3.PerformClick()
+        ' Harbor's Bayside page is picked, sent, edited and sent again, which leaves its book as it
+        ' was for the other tests.
+        form1 = start_program()
+        choose(form1, "Harbor Kitchen & Bath")
+        walk_plumbing(form1, form1.RadCab6, form1.radCab3)
+        form1.btnSubmit.PerformClick()
         pump()
-        raise(form1.dgvPlumbing, "OnCellContentClick", New DataGridViewCellEventArgs(0, 0))
-        Assert.AreEqual("Aquaflow Faucets     10%", P.Forms.frmEdit.Text)
-        Assert.AreEqual("20%", P.Forms.frmEdit.radCab3.Text)
-        Assert.AreEqual("Aquaflow Faucets", form1.dudPlbg.Text)
-        P.Forms.frmEdit.radCab3.PerformClick()
+        ' Under Mono a click on the current cell begins editing it; the edit ends when focus moves on.
+        form1.dgvPlumbing.CurrentCell = form1.dgvPlumbing.Rows(0).Cells(1)
+        form1.dgvPlumbing.BeginEdit(False)
+        raise(form1.dgvPlumbing, "OnCellContentClick", New DataGridViewCellEventArgs(1, 0))
+        Assert.AreEqual("Bayside Sinks     25%", P.Forms.frmEdit.Text)
+        Assert.AreEqual("15%", P.Forms.frmEdit.radCab2.Text)
+        Assert.AreEqual("Bayside Sinks", form1.dudPlbg.Text)
+        P.Forms.frmEdit.radCab2.PerformClick()
         pump()
-        Assert.AreEqual("20%", form1.dgvPlumbing.Rows(0).Cells("PlbPercentage1").Value)
+        form1.dgvPlumbing.EndEdit()
+        Assert.AreEqual("15%", form1.dgvPlumbing.Rows(0).Cells("PlbPercentage1").Value)
         Assert.AreEqual("End of List", form1.dudPlbg.Text)
+        ' Submit sends the edited tier's page and takes out the one sent for the first pick.
+        form1.btnSubmit.PerformClick()
+        pump()
+        CollectionAssert.Contains(book_pages("10010"), "1012")
+        CollectionAssert.DoesNotContain(book_pages("10010"), "1013")
     End Sub
 
     <Test>
